@@ -6,7 +6,6 @@ Imports SharpSxwnl
 Partial Public Class 主窗口
     Inherits System.Windows.Forms.Form
 
-    Private Declare Ansi Function SetForegroundWindow Lib "user32" (ByVal hwnd As Integer) As Integer
 
     Private Sub 万年历_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 万年历.Click
         万年历窗口.Show()

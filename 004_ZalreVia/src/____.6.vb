@@ -238,7 +238,7 @@ Public Class 校时窗口
     '设置文本框2的值(本机时间)，并将源文本框1中的服务器时间加秒
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
         文本框2.Text = Format(Now, "yyyy-M-d H:mm:ss")
-        Dim 比较 As String = Left(文本框1.Text, 2)
+        Dim 比较 As String = Strings.Left(文本框1.Text, 2)
         ' Only dates are advanced each second. Status texts starting "请先" or "获取" would make CDate
         ' throw.
         If 比较 <> "请先" And 比较 <> "获取" And 比较 <> "18" Then

@@ -13,7 +13,7 @@ Partial Public Class 万年历窗口
         今天按钮.Focus()
     End Sub
 
-    Private Sub 万年历窗口_Move(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 万年历窗口_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
         Dim Screen_width As Integer = 屏幕宽度 - 3
         Dim Screen_height As Integer = 屏幕高度 - 3
         Dim Auto_width As Integer = Me.Location.X
@@ -27,7 +27,7 @@ Partial Public Class 万年历窗口
         Me.Location = New Point(Auto_width, Auto_height)
     End Sub
 
-    Private Sub 万年历窗口_Closed(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 万年历窗口_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         日历窗口是否打开 = False
         主窗口.ContextMenuStrip = 主窗口.菜单
         主窗口.通知栏提示.ContextMenuStrip = 主窗口.菜单
@@ -37,7 +37,7 @@ Partial Public Class 万年历窗口
         Me.Dispose()
     End Sub
 
-    Private Sub 万年历窗口_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub 万年历窗口_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         日历窗口是否打开 = True
         '加载IFE文件的图片
         Dim IFE皮肤图片 As String = 读INI("系统配置", "窗口背景图片", "", 配置文件路径)
@@ -246,7 +246,7 @@ Partial Public Class 万年历窗口
             ' Or evaluates every operand, so empty or non-numeric text reaches CInt and throws.
             ' The empty Catch then leaves 月份 unchanged. Out-of-range values wrap: below 1 becomes
             ' 12, above 12 becomes 1.
-            If Left(月.Text, 1) = "-" Or 月.Text = "" Or CInt(月.Text) < 1 Then
+            If Strings.Left(月.Text, 1) = "-" Or 月.Text = "" Or CInt(月.Text) < 1 Then
                 月.Text = 12
                 月.NumUD.Value = 12
                 今天按钮.Focus()

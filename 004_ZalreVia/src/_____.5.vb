@@ -199,10 +199,10 @@ Partial Public Class 万年历窗口
         MsgBox(lun.nianLiHTML(t) & vbCrLf & lun.nianLi2HTML(t))
     End Sub
 
-    Private Sub 万年历窗口_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub 万年历窗口_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         Me.Cursor = 时钟cur
     End Sub
-    Private Sub 万年历窗口_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub 万年历窗口_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
         Me.Cursor = 时钟cur
     End Sub
 End Class

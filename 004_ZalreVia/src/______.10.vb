@@ -1,27 +1,6 @@
 Imports System.Runtime.InteropServices
 
 Partial Module 系统配置模块
-    Public 分针长度 As Single
-    Public 时针长度 As Single
-    Public 秒针尾长 As Single, 分针尾长 As Single, 时针尾长 As Single
-    Public 秒针宽度 As Single, 分针宽度 As Single, 时针宽度 As Single
-    Public 秒针弧度 As Single, 分针弧度 As Single, 时针弧度 As Single
-    Public 反弹弧度 As Single, 分针上点弧度 As Single, 分针下点弧度 As Single, 时针上点弧度 As Single, 时针下点弧度 As Single
-    Public 弧度差 As Single, 度数差 As Single
-    Public 秒针余弦值 As Single, 秒针正弦值 As Single
-    Public 分针余弦值 As Single, 分针正弦值 As Single
-    Public 时针余弦值 As Single, 时针正弦值 As Single
-    Public 反弹余弦值 As Single, 反弹正弦值 As Single
-    Public 分上正弦值 As Single, 分下余弦值 As Single
-    Public 时上正弦值 As Single, 时下余弦值 As Single
-    Public 秒针起点X As Single, 秒针起点Y As Single
-    Public 分针起点X As Single, 分针起点Y As Single
-    Public 时针起点X As Single, 时针起点Y As Single
-    Public 反弹起点X As Single, 反弹起点Y As Single
-    Public 秒针终点Y As Single
-    Public 分针终点X As Single, 分针终点Y As Single
-    Public 时针终点X As Single, 时针终点Y As Single
-    Public 反弹终点X As Single, 反弹终点Y As Single
 
 #Region "窗体调用WIN32API函数及结构体等"
     <StructLayout(LayoutKind.Sequential)> Public Structure BLENDFUNCTION
@@ -31,12 +10,6 @@ Partial Module 系统配置模块
         Public AlphaFormat As Byte
     End Structure
 
-    Public Structure RECT
-        Public Left As Integer
-        Public Top As Integer
-        Public Right As Integer
-        Public Bottom As Integer
-    End Structure
 
 #End Region
 

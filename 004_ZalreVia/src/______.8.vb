@@ -116,7 +116,7 @@ Partial Module 系统配置模块
     Public 阴影秒针起点X, 阴影秒针起点Y, 阴影分针起点X, 阴影分针起点Y, 阴影时针起点X, 阴影时针起点Y, 阴影反弹起点X, 阴影反弹起点Y As Single
     Public 阴影秒针终点X, 阴影秒针终点Y, 阴影分针终点X, 阴影分针终点Y, 阴影时针终点X, 阴影时针终点Y, 阴影反弹终点X, 阴影反弹终点Y As Single
     Public hPen, mPen, sPen, YhPen, YmPen, YsPen As Pen,
-          时针颜色, 分针颜色, 秒针颜色, 窗口文字颜色, 秒针阴影色, 分针阴影色, 时针阴影色 As Color,
+          时针颜色, 分针颜色, 秒针颜色, 窗口文字颜色 As Color,
                时针画刷, 分针画刷, 秒针画刷, 阴影时画刷, 阴影分画刷, 阴影秒画刷, 数字画刷, 渐变画刷 As Brush,
            OldLocation, 渐变p1, 渐变p2 As Point
 
@@ -202,15 +202,12 @@ Partial Module 系统配置模块
 #Region "农历阴历节假日定义"
 
     Public 农历月, 农历日 As String
-    Public 是否显示农历,
-         是否显示节气, 是否显示节日 As Boolean
     Public 特别农历 As String
     Public 公历节日数量, 农历节日数量, 星期节日数量 As Integer
 
 #End Region
 
 #Region "是否显示背景年月"
-    Public 晚上天黑 As DateTime
 #End Region
 
 

@@ -144,12 +144,12 @@ Partial Public Class 天气城市设置窗口
 
     End Sub
 
-    Private Sub 天气城市设置窗口_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub 天气城市设置窗口_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         GC.Collect()
         Me.Dispose()
     End Sub
 
-    Private Sub 天气城市设置窗口_Shown(sender As Object, e As EventArgs)
+    Private Sub 天气城市设置窗口_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Dim 位置X As Int32 = 万年历窗口.Location.X + 821
         Dim 位置Y As Int32 = 万年历窗口.Location.Y
 
@@ -170,7 +170,7 @@ Partial Public Class 天气城市设置窗口
         Me.Location = New Point(位置X, 位置Y)
     End Sub
 
-    Private Sub 天气城市设置窗口_Load(sender As Object, e As EventArgs)
+    Private Sub 天气城市设置窗口_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim 文件名 As String = 程序.读INI("系统配置", "窗口背景图片", "", 配置文件路径)
         If 图形图像.文件是否为图片(文件名) Then
             ' Loading from a copy of the bytes keeps the image file unlocked.
@@ -195,14 +195,14 @@ Partial Public Class 天气城市设置窗口
         区县框.Cursor = 时钟cur
     End Sub
 
-    Private Sub 天气城市设置窗口_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub 天气城市设置窗口_MouseDown(sender As Object, e As MouseEventArgs) Handles MyBase.MouseDown
         ReleaseCapture()
         ' &HA1 with 2 is WM_NCLBUTTONDOWN on the caption, so the body drags the window.
         ' ReleaseCapture must come first.
         SendMessageA(CInt(Me.Handle), &HA1, 2, 0)
     End Sub
 
-    Private Sub 天气城市设置窗口_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub 天气城市设置窗口_MouseMove(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         Dim 位置X As Int32 = Me.Location.X
         Dim 位置Y As Int32 = Me.Location.Y
 
