@@ -2,10 +2,12 @@
 # Builds every part and runs the tests: bash build.sh
 set -euo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
-dotnet build All.sln -nologo -v q
+export MONO_IOMAP=all LANG=zh_CN.UTF-8 ALSA_CONFIG_PATH="$PWD/stubs/alsa/asound.conf"
+dotnet build All.slnx -nologo -v q
 # The native stand-in for the Windows DLLs, beside every assembly that calls them.
-for d in out out/动画时钟 tests/bin; do mkdir -p "$d"; bash stubs/win32/build.sh "$d"; done
+for d in out out/动画时钟 tests/bin; do bash stubs/win32/build.sh "$d"; done
+# What every Windows machine has and Mono lacks: the HKLM Run key that both programs open.
+csharp -e 'Microsoft.Win32.Registry.LocalMachine.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run").Close();'
 # The runner lies beside the tests, so that Application.StartupPath is the tests' folder.
 cp -f ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* tests/bin/
-xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain
+xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain -parallel none

@@ -186,6 +186,8 @@ Public Class 校时窗口
         ipAddress(3, 0) = "time-a.timefreq.bldrdoc.gov" : ipAddress(3, 1) = "132.163.4.101"
         ipAddress(4, 0) = "time-b.timefreq.bldrdoc.gov" : ipAddress(4, 1) = "132.163.4.102"
         Dim IPAD As String = ipAddress(index, 0)
+        ' 校时服务器 in 配置.ini, when set, replaces the chosen host (a run points it at 127.0.0.1).
+        IPAD = Clock.程序.读INI("系统配置", "校时服务器", IPAD, 配置文件路径)
         Try
             TcpC.Connect(IPAD, Port)
             Dim NetStr As NetworkStream

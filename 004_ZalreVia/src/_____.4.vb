@@ -406,7 +406,7 @@ Partial Public Class 万年历窗口
             e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
         End If
     End Sub
-    Private Sub 切换标签_Click(sender As Object, e As MouseEventArgs) Handles 切换标签.MouseClick
+    Private Sub 切换标签_Click(sender As Object, e As MouseEventArgs) Handles 切换标签.Click
         ' Only the left button opens the city settings dialog, and the dialog is modal.
         If e.Button = MouseButtons.Left Then
             My.Forms.天气城市设置窗口.ShowDialog()

@@ -152,7 +152,7 @@ Partial Public Class 万年历窗口
         ob.d = Integer.Parse(号数)
         Dim ty As CalcJieQiType = CalcJieQiType.农历日期变化时刻也计算节气
         lun.CalcJieQiInfo(ob, ty)
-        Dim sb As New Text.StringBuilder()
+        Dim sb As New System.Text.StringBuilder()
         Dim info As JieQiInfo = Nothing
         ' The loop order puts the date's own solar term first, then the previous one, then the
         ' next.

@@ -207,7 +207,7 @@ Partial Class Flash窗口
         Me.Name = "Flash窗口"
         Me.ShowIcon = False
         Me.ShowInTaskbar = False
-        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual
         Me.菜单.ResumeLayout(False)
         CType(Me.动画框, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)

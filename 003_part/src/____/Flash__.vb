@@ -131,6 +131,7 @@ Public Class Flash窗口
         ' Flags 5 (SWP_NOSIZE and SWP_NOZORDER) move the window only, so the width, height and
         ' insert-after arguments are ignored.
         SetWindowPos(Me.Handle, 0, 氢, 汞, Me.Width, Me.Height, 5)
+        Location = New Point(氢, 汞) ' Mono: the call above does not move the form's own bounds
         动画窗口加载设置()
         是否有影无形 = Split(读INI("系统配置", "时钟层次", "", 配置文件路径), "|")(0)
         Select Case 是否有影无形
