@@ -67,11 +67,11 @@ Public Class 校时窗口
         主窗口.ContextMenuStrip = Nothing
         主窗口.通知栏提示.ContextMenuStrip = Nothing
         '获取所以时区列表
-        Dim allTimeZones = TimeZoneInfo.GetSystemTimeZones
+        Dim allTimeZones = TimeZoneInfo.GetSystemTimeZones.Select(AddressOf 时区显示名).ToList
         '向下拉框添加时区
         时区框.DataSource = allTimeZones
         '将时区定位到系统时间
-        时区框.Text = TimeZoneInfo.Local.ToString
+        时区框.Text = 时区显示名(TimeZoneInfo.Local)
         本机时区索引 = 时区框.SelectedIndex
         '设置默认服务器
         服务器框.SelectedIndex = 0
@@ -206,6 +206,13 @@ Public Class 校时窗口
         Catch ex As Exception
             '可以换一个服务器重试
         End Try
+    End Function
+    ' Windows names a zone "(UTC+08:00) …", the text 时区偏移量 reads; Mono gives only its abbreviation,
+    ' so there the name is built the Windows way from the base offset and the zone's id.
+    Private Function 时区显示名(时区 As TimeZoneInfo) As String
+        If 时区.DisplayName.StartsWith("(UTC") Then Return 时区.DisplayName
+        Dim 偏移 As TimeSpan = 时区.BaseUtcOffset
+        Return If(偏移 = TimeSpan.Zero, "(UTC) ", "(UTC" & If(偏移 < TimeSpan.Zero, "-", "+") & 偏移.ToString("hh\:mm") & ") ") & 时区.Id
     End Function
     '返回一个时区偏移的分钟数
     Private Function 时区偏移量(时区名称 As String) As Integer
