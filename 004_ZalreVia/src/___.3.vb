@@ -236,7 +236,7 @@ Partial Public Class 主窗口
                     嵌入桌面.Image = My.Resources.Resource1.对钩
             End Select
             '加载背景图片
-            背景图片 = Image.FromFile(图片路径)
+            背景图片 = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(图片路径)))
             Me.Width = CInt(背景图片.Width * 缩放比例)
             Me.Height = CInt(背景图片.Height * 缩放比例)
             窗体句柄 = Handle

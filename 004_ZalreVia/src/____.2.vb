@@ -209,9 +209,9 @@ Partial Public Class 主窗口
             ' New Bitmap throws if a hand image file is missing, because the 有…图片 flags are not
             ' checked here. That ends the loading.
             If 指针类型 > 1 Then '只在传统指针模式下有效
-                秒针图片 = New Bitmap(秒针图片路径)
-                分针图片 = New Bitmap(分针图片路径)
-                时针图片 = New Bitmap(时针图片路径)
+                秒针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(秒针图片路径)))
+                分针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(分针图片路径)))
+                时针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(时针图片路径)))
                 Dim 时针位置 As String = 读INI("系统配置", "时针中心位置", "", 配置文件路径)
                 时针旋转点.X = Split(时针位置, "|")(0)
                 时针旋转点.Y = Split(时针位置, "|")(1)

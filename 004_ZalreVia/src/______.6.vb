@@ -110,7 +110,7 @@ Partial Public Class 软件设置窗口
     Private Sub 软件设置窗口_Load(sender As Object, e As System.EventArgs) Handles Me.Load
         Dim 背景图片路径 As String = 读INI("系统配置", "窗口背景图片", "", 配置文件路径)
         If System.IO.File.Exists(背景图片路径) Then
-            Me.BackgroundImage = System.Drawing.Image.FromFile(背景图片路径)
+            Me.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes(背景图片路径)))
         End If
         反弹.ForeColor = 窗口文字颜色
         阴影.ForeColor = 窗口文字颜色
@@ -341,9 +341,9 @@ Partial Public Class 软件设置窗口
     Private Sub 秒针长度框_ValueChanged(sender As Object, e As System.EventArgs) Handles 秒针长度框.ValueChanged
         秒针长度 = CSng(秒针长度框.Value)
         If 类型框.SelectedIndex > 1 Then
-            主窗口.秒针图片 = New Bitmap(主窗口.秒针图片路径)
-            主窗口.分针图片 = New Bitmap(主窗口.分针图片路径)
-            主窗口.时针图片 = New Bitmap(主窗口.时针图片路径)
+            主窗口.秒针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(主窗口.秒针图片路径)))
+            主窗口.分针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(主窗口.分针图片路径)))
+            主窗口.时针图片 = New Bitmap(New MemoryStream(File.ReadAllBytes(主窗口.时针图片路径)))
             ' The second hand's tail is measured against its front, not its full height. For
             ' example, height 200 with centre Y 160 gives (200-160)/160 = 0.25, so a length of 100
             ' gives a full length of 125. The minute hand is then 125*0.69 = 86.25 and the hour
@@ -448,7 +448,7 @@ Partial Public Class 软件设置窗口
     ''' </summary>
     Private Sub 比例框_SelectedIndexChanged(sender As Object, e As System.EventArgs) Handles 比例框.SelectedIndexChanged
         If 是否手动打开 = True Then
-            Dim 背景图片 As System.Drawing.Image = System.Drawing.Image.FromFile(Application.StartupPath & 读INI("系统配置", "图片路径", "", 配置文件路径))
+            Dim 背景图片 As System.Drawing.Image = System.Drawing.Image.FromStream(New MemoryStream(File.ReadAllBytes(Application.StartupPath & 读INI("系统配置", "图片路径", "", 配置文件路径))))
             ' 缩放比例 still holds the old scale here.
             Dim 秒针长 As Single = CSng(秒针长度框.Value) / (背景图片.Width * 缩放比例)
             Dim 针左 As Single = CSng(针心左边框.Value) / (背景图片.Width * 缩放比例)

@@ -5,7 +5,7 @@ Namespace Clock
         Public Function 文件是否为图片(ByVal 路径 As String) As Boolean
             If Not File.Exists(路径) Then Return False
             Try
-                Using 图 As Image = Image.FromFile(路径)
+                Using 图 As Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(路径)))
                     Return True
                 End Using
             Catch ex As Exception
