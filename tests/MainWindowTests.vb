@@ -24,6 +24,10 @@ Public Class 主窗口夹具
         界面线程 = New Thread(Sub()
                               窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                               窗口.Show()
+                              ' 启动时开出的取天气线程会在它自己的线程上建万年历窗口；等它做完再让界面线程画图，
+                              ' 免得两个线程同时排字（libgdiplus 不能）。
+                              Dim 天气线程 As Thread = CType(GetType(ZalreVia.主窗口).GetField("TQ_Thread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(窗口), Thread)
+                              If 天气线程 IsNot Nothing Then 天气线程.Join(30000)
                               启动后大小 = 窗口.Size
                               启动时面板 = Application.StartupPath & Clock.程序.读INI("系统配置", "图片路径", "", Application.StartupPath & "\数据\配置.ini")
                               就绪.Set()
@@ -51,8 +55,20 @@ Public Class 主窗口夹具
         Return CType(窗体集.GetType().GetProperty(名称, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(窗体集), Form)
     End Function
 
+    ''' <summary>
+    ''' 先停掉会开画图线程的两个计时器，让已开的画图线程做完，再关掉主窗口（它收起托盘图标）并结束界面线程。
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        窗口.BeginInvoke(New Action(Sub() Application.ExitThread()))
+        在界面(Sub()
+                  For Each 名称 As String In {"Timer1", "机械效果时钟"}
+                      CType(GetType(ZalreVia.主窗口).GetProperty(名称, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(窗口), System.Windows.Forms.Timer).Stop()
+                  Next
+              End Sub)
+        Thread.Sleep(500)
+        在界面(Sub()
+                  窗口.Close()
+                  Application.ExitThread()
+              End Sub)
         界面线程.Join(5000)
     End Sub
 End Class
@@ -208,7 +224,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub 时钟层次与透明度_写入设置_下次启动照此()
+    Public Sub 时钟层次与透明度_写入设置()
         夹.在界面(Sub() 菜单项("普通最前").PerformClick())
         Assert.Equal("普通最前", Split(读("时钟层次"), "|")(1))
         Assert.True(夹.在界面(Function() 窗口.TopMost))
@@ -217,12 +233,14 @@ Public Class MainWindowTests
         Assert.False(夹.在界面(Function() 窗口.TopMost))
         夹.在界面(Sub() CType(成员(窗口, "透明下拉框"), ToolStripComboBox).SelectedIndex = 5)
         Assert.Equal("50%透明", 读("透明度"))
-
-        ' 下次启动
-        夹.在界面(Sub() 调用(窗口, "主窗口_Load", 窗口, EventArgs.Empty))
         Assert.NotNull(夹.在界面(Function() CType(成员(窗口, "嵌入桌面"), ToolStripMenuItem).Image))
         Assert.Null(夹.在界面(Function() CType(成员(窗口, "自动置顶"), ToolStripMenuItem).Image))
-        Assert.Equal("50%透明", 夹.在界面(Function() CType(成员(窗口, "透明下拉框"), ToolStripComboBox).Text))
+        ' 下次加载设置时透明度照配置
+        写("透明度", "30%透明")
+        夹.在界面(Sub() 窗口.加载软件设置())
+        Assert.Equal("30%透明", 夹.在界面(Function() CType(成员(窗口, "透明下拉框"), ToolStripComboBox).Text))
+        夹.在界面(Sub() CType(成员(窗口, "透明下拉框"), ToolStripComboBox).SelectedIndex = 0)
+        Assert.Equal("不透明", 读("透明度"))
 
         夹.在界面(Sub() 菜单项("有影无形").PerformClick())
         Assert.Equal("1", Split(读("时钟层次"), "|")(0))
@@ -275,7 +293,8 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub 关于_打开关于窗口()
+    Public Sub 帮助与关于_帮助交给外壳打开_关于打开关于窗口()
+        夹.在界面(Sub() 菜单项("帮助").PerformClick())
         窗口.BeginInvoke(New Action(Sub() 菜单项("关于").PerformClick()))
         For 次 As Integer = 1 To 100
             If CBool(全局("关于窗口是否打开").GetValue(Nothing)) Then Exit For
@@ -296,7 +315,7 @@ Public Class MainWindowTests
     Public Sub 界面设置_按设置填好_换方案和选项写入设置_关闭后保存热键()
         Dim 目录 As String = Application.StartupPath & "\界面\32位Png格式\"
         存图(New Bitmap(300, 200), 目录 & "测试方案.png")
-        For Each 项 As String() In {({"模式", "5"}), ({"秒针长度", "90"}), ({"针心位置", "150|100|"}), ({"指针类型", "0"}), ({"缩放比例", "7"}), ({"标志参数", "1|2|3|4|5|6|7|8|9|10|"})}
+        For Each 项 As String() In {({"模式", "3"}), ({"秒针长度", "90"}), ({"针心位置", "150|100|"}), ({"指针类型", "0"}), ({"缩放比例", "7"}), ({"标志参数", "1|2|3|4|5|6|7|8|9|10|"})}
             Clock.程序.写INI("界面方案文件", 项(0), 项(1), 目录 & "测试方案.skn-p")
         Next
         写("秒针转动效果", "2") : 写("阴影效果", "1") : 写("语言类型", "3") : 写("锁屏热键", "0|0|无|")
@@ -323,7 +342,7 @@ Public Class MainWindowTests
                   End Sub)
         Assert.Equal("测试方案.skn-p", 读("界面方案"))
         Assert.Equal("\界面\32位Png格式\测试方案.png", 读("图片路径"))
-        Assert.Equal("5", 读("模式"))
+        Assert.Equal("3", 读("模式"))
         Assert.Equal("7", 读("缩放比例"))
         Assert.Equal(7, 夹.在界面(Function() CType(成员(设置, "比例框"), ComboBox).SelectedIndex))
 

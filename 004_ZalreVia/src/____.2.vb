@@ -262,7 +262,7 @@ Partial Public Class 主窗口
             '为指定的字节数组分配非托管内存，分配好内存后，用Marshal.Copy把托管中的数组中的字节拷入非托管内存中  
             fontptr = System.Runtime.InteropServices.Marshal.AllocCoTaskMem(fontbytes.Length)
             System.Runtime.InteropServices.Marshal.Copy(fontbytes, 0, fontptr, fontbytes.Length)
-            Dim 私有字体集合 As New PrivateFontCollection
+            Static 私有字体集合 As New PrivateFontCollection
             私有字体集合.AddMemoryFont(fontptr, fontbytes.Length)
             System.Runtime.InteropServices.Marshal.FreeCoTaskMem(fontptr)
             FFS = 私有字体集合.Families

@@ -99,7 +99,7 @@ Namespace Clock
             Public Sub New(ByVal 提示 As String, ByVal 密码 As String, ByVal 图片路径 As String, ByVal 泡泡数 As Integer, ByVal 泡泡最大半径 As Integer)
                 Me.提示 = 提示
                 Me.密码 = 密码
-                If 文件是否为图片(图片路径) Then 图片 = Image.FromFile(图片路径)
+                If 文件是否为图片(图片路径) Then 图片 = Image.FromStream(New MemoryStream(File.ReadAllBytes(图片路径)))
                 Text = "ZalreViaScreenLock"
                 FormBorderStyle = FormBorderStyle.None
                 StartPosition = FormStartPosition.Manual
