@@ -10,4 +10,6 @@ for d in out out/动画时钟 tests/bin; do bash stubs/win32/build.sh "$d"; done
 csharp -e 'Microsoft.Win32.Registry.LocalMachine.CreateSubKey(@"Software\Microsoft\Windows\CurrentVersion\Run").Close();'
 # The runner lies beside the tests, so that Application.StartupPath is the tests' folder.
 cp -f ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.* tests/bin/
-xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain -parallel none
+xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain -parallel none | tee tests/bin/run.log || status=$?
+sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+), Skipped: ([0-9]+).*/echo "$((\1-\2-\3-\4)) passed, $((\2+\3)) failed"/p' tests/bin/run.log | sh
+exit "${status:-0}"
