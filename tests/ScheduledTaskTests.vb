@@ -1,0 +1,395 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Text
+Imports System.Threading
+
+' 定时任务（菜单“定时设置”）：定时任务窗口、任务项目设置窗口和它的对话框，项目倒计时按条件触发，
+' 执行定时任务完成任务。主窗口在夹具的界面线程上运行，它的 Timer1 停着，测试自己调 项目倒计时 走一拍。
+' 关机、注销、重启、关显示器只到 Windows 的替身为止；关闭软件只关测试自己启动的进程。
+
+''' <summary>首次启动的主窗口（秒表停住），运行在专用的 STA 线程上。</summary>
+Public Class 定时任务夹具
+    Implements IDisposable
+
+    Public 窗口 As ZalreVia.主窗口
+    Private ReadOnly 界面线程 As Thread
+    Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    Public Sub New()
+        If Directory.Exists(Application.StartupPath & "/数据") Then Directory.Delete(Application.StartupPath & "/数据", True)
+        ' 首次启动写的设置；面板图片路径改用“/”：Mono 的 Image.FromFile 不认“\”，否则启动时弹框并关窗。
+        ZalreVia.程序辅助类.生成配置文件()
+        Clock.程序.写INI("系统配置", "图片路径", "/界面/32位Png格式/水晶球_蓝.png", Application.StartupPath & "/数据/配置.ini")
+        Dim 就绪 As New ManualResetEvent(False)
+        界面线程 = New Thread(Sub()
+                              窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
+                              窗口.Show()
+                              CType(成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
+                              就绪.Set()
+                              Application.Run()
+                          End Sub)
+        界面线程.IsBackground = True
+        界面线程.SetApartmentState(ApartmentState.STA)
+        界面线程.Start()
+        就绪.WaitOne(60000)
+    End Sub
+
+    ''' <summary>主程序某个窗体类的默认实例（My.Forms.X），须在界面线程上调用。</summary>
+    Public Shared Function 默认窗体(名称 As String) As Form
+        Dim 窗体集 As Object = GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.My.MyProject").GetProperty("Forms", 全部).GetValue(Nothing)
+        Return CType(窗体集.GetType().GetProperty(名称, 全部).GetValue(窗体集), Form)
+    End Function
+
+    ''' <summary>对象的字段或属性（设计器的 WithEvents 控件是属性）。</summary>
+    Public Shared Function 成员(对象 As Object, 名称 As String) As Object
+        Dim 属性 As PropertyInfo = 对象.GetType().GetProperty(名称, 全部)
+        If 属性 IsNot Nothing Then Return 属性.GetValue(对象)
+        Return 对象.GetType().GetField(名称, 全部).GetValue(对象)
+    End Function
+
+    Public Function 在界面(Of T)(做 As Func(Of T)) As T
+        Return CType(窗口.Invoke(做), T)
+    End Function
+
+    Public Sub 在界面(做 As Action)
+        窗口.Invoke(做)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        窗口.BeginInvoke(New Action(Sub() Application.ExitThread()))
+        界面线程.Join(5000)
+    End Sub
+End Class
+
+<CollectionDefinition("定时任务")>
+Public Class 定时任务集合
+    Implements ICollectionFixture(Of 定时任务夹具)
+End Class
+
+<Collection("定时任务")>
+Public Class ScheduledTaskTests
+    Private ReadOnly 夹 As 定时任务夹具
+    Private ReadOnly 窗口 As ZalreVia.主窗口
+
+    Public Sub New(夹具 As 定时任务夹具)
+        夹 = 夹具
+        窗口 = 夹具.窗口
+    End Sub
+
+#Region "辅助"
+
+    Private Shared ReadOnly 定时文件 As String = Application.StartupPath & "/数据/定时设置.ds"
+    Private Shared ReadOnly GB As Encoding = Encoding.GetEncoding("gb2312")
+
+    Private Shared Function 成员(对象 As Object, 名称 As String) As Object
+        Return 定时任务夹具.成员(对象, 名称)
+    End Function
+
+    Private Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
+        Return 对象.GetType().GetMethod(名称, 定时任务夹具.全部).Invoke(对象, 参数)
+    End Function
+
+    Private Shared Function 全局(名称 As String) As FieldInfo
+        Return GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField(名称, 定时任务夹具.全部)
+    End Function
+
+    ''' <summary>定时设置.ds 的一行：条件 Chr(8) 任务 Chr(8)。</summary>
+    Private Shared Function 行(条件 As String, 任务 As String) As String
+        Return 条件 & Chr(8) & 任务 & Chr(8)
+    End Function
+
+    ''' <summary>存下任务行，由定时任务窗口的加载过程读进 主窗口.项目全称，已执行标记清零。</summary>
+    Private Sub 存任务(ParamArray 行们() As String)
+        File.WriteAllText(定时文件, String.Join(vbCrLf, 行们) & vbCrLf, GB)
+        夹.在界面(Sub()
+                      调用(定时任务夹具.默认窗体("定时任务窗口"), "定时列表框加载任务项目")
+                      Array.Clear(窗口.项目序号, 0, 窗口.项目序号.Length)
+                  End Sub)
+    End Sub
+
+    Private Sub 走一拍()
+        夹.在界面(Sub() 调用(窗口, "项目倒计时"))
+    End Sub
+
+    ''' <summary>存一个“此日·此刻”的任务并走一拍，即交给 执行定时任务。</summary>
+    Private Sub 执行(任务 As String)
+        存任务(行(此刻条件(0, Now), 任务))
+        走一拍()
+    End Sub
+
+    ''' <summary>任务项目设置窗口存的条件格式：代码┃显示┃附加┃时间┃备注┃（此日的时间带日期）。</summary>
+    Private Shared Function 此刻条件(代码 As Integer, 时刻 As Date, Optional 附加 As String = "") As String
+        Return 代码 & "┃条件" & 代码 & "┃" & 附加 & "┃" & If(代码 = 0, 时刻.ToString("yyyy/M/d H:mm:ss"), 时刻.ToString("H:mm:ss")) & "┃备注┃"
+    End Function
+
+    Private Shared Function 秒数条件(代码 As Integer, 秒 As Integer) As String
+        Return 代码 & "┃条件" & 代码 & "┃┃" & 秒 & "┃┃"
+    End Function
+
+    ''' <summary>截下屏幕 (0,0) 起 4×4 存到新目录的任务；已截图 看它是否执行了。</summary>
+    Private Shared Function 截图任务(ByRef 目录 As String) As String
+        目录 = Path.Combine(Path.GetTempPath(), "zv8_" & Guid.NewGuid().ToString("N"))
+        Return "6┃3┃0|0|4|4|50|┃" & 目录 & "┃"
+    End Function
+
+    Private Shared Function 截图文件(目录 As String) As String()
+        Dim 日目录 As String = 目录 & "/屏幕截图/" & Format(Now, "yyyy年M月d日")
+        Return If(Directory.Exists(日目录), Directory.GetFiles(日目录, "*.jpg"), New String() {})
+    End Function
+
+    Private Function 打开的窗体(类型名 As String) As Form
+        Return 夹.在界面(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType().Name = 类型名 AndAlso Not f.IsDisposed AndAlso f.Visible))
+    End Function
+
+    ''' <summary>等某类窗体（例如模态对话框）出现，最多 10 秒。</summary>
+    Private Function 等窗体(类型名 As String) As Form
+        For 次 As Integer = 1 To 100
+            Dim 窗 As Form = 打开的窗体(类型名)
+            If 窗 IsNot Nothing Then Return 窗
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException(类型名)
+    End Function
+
+    ''' <summary>回答弹出的 MsgBox。</summary>
+    Private Sub 回答(结果 As DialogResult)
+        Dim 框 As Form = 等窗体("MessageBoxForm")
+        夹.在界面(Sub() 框.DialogResult = 结果)
+    End Sub
+
+    Private Sub 稍后(做 As Action)
+        窗口.BeginInvoke(做)
+    End Sub
+
+    Private Function 等到(条件 As Func(Of Boolean), Optional 毫秒 As Integer = 5000) As Boolean
+        Dim 起 As Date = Now
+        Do Until 条件()
+            If (Now - 起).TotalMilliseconds > 毫秒 Then Return False
+            Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+#End Region
+
+#Region "触发条件（项目倒计时）"
+
+    ''' <summary>此日/每天/每周/每月/每年：此刻到点的执行且只执行一次；未到点（晚一分钟或明天）的不执行。</summary>
+    <Theory>
+    <InlineData(0)>
+    <InlineData(1)>
+    <InlineData(2)>
+    <InlineData(3)>
+    <InlineData(4)>
+    Public Sub 定时条件_到点执行一次_未到不执行(代码 As Integer)
+        Dim 附加 = Function(d As Date) Choose(代码 + 1, "", "8|8|", CStr(CInt(d.DayOfWeek)), CStr(d.Day), d.Month & "|" & d.Day & "|").ToString()
+        Dim 未到 As Date = If(代码 <= 1, Now.AddMinutes(1), Now.AddDays(1))
+        Dim 到 As String = Nothing, 不到 As String = Nothing
+        存任务(行(此刻条件(代码, 未到, 附加(未到)), 截图任务(不到)), 行(此刻条件(代码, Now, 附加(Now)), 截图任务(到)))
+        走一拍()
+        Assert.Single(截图文件(到))
+        Assert.Empty(截图文件(不到))
+        Directory.Delete(到, True)
+        走一拍()
+        Assert.Empty(截图文件(到))
+    End Sub
+
+    <Fact>
+    Public Sub 每天_除外的周末日不执行()
+        Dim 目录 As String = Nothing
+        ' 编辑窗口把勾选的周六、周日存成 6、0（不除外为 8）；这里把今天当作除外的那天。
+        存任务(行(此刻条件(1, Now, "8|" & CInt(Now.DayOfWeek) & "|"), 截图任务(目录)))
+        走一拍()
+        Assert.Empty(截图文件(目录))
+    End Sub
+
+    <Fact>
+    Public Sub 开机后N秒_到那一秒执行()
+        Dim 到 As String = Nothing, 不到 As String = Nothing
+        夹.在界面(Sub()
+                      Dim 秒 As Integer = Environment.TickCount \ 1000
+                      存任务(行(秒数条件(5, 秒 + 5), 截图任务(不到)), 行(秒数条件(5, 秒), 截图任务(到)))
+                      调用(窗口, "项目倒计时")
+                  End Sub)
+        Assert.Single(截图文件(到))
+        Assert.Empty(截图文件(不到))
+    End Sub
+
+    <Fact>
+    Public Sub 连续空闲N秒_空闲够了执行()
+        Dim 到 As String = Nothing, 不到 As String = Nothing
+        夹.在界面(Sub()
+                      Dim 秒 As Integer = Clock.系统.获取空闲时间()
+                      存任务(行(秒数条件(6, 秒 + 100), 截图任务(不到)), 行(秒数条件(6, 秒), 截图任务(到)))
+                      调用(窗口, "项目倒计时")
+                  End Sub)
+        Assert.Single(截图文件(到))
+        Assert.Empty(截图文件(不到))
+    End Sub
+
+    <Fact>
+    Public Sub 每次间隔N秒_拍数是N的倍数时执行()
+        Dim 目录 As String = Nothing
+        存任务(行(秒数条件(7, 5), 截图任务(目录)))
+        窗口.间隔时间 = 3
+        走一拍()
+        Assert.Empty(截图文件(目录))
+        走一拍()
+        Assert.Single(截图文件(目录))
+    End Sub
+
+    <Fact>
+    Public Sub 现在开始等待_倒数到点执行一次_不存入文件()
+        Dim 目录 As String = Nothing
+        存任务()
+        夹.在界面(Sub()
+                      窗口.开始等待全称 = 行(秒数条件(8, 2), 截图任务(目录))
+                      窗口.开始时间 = 0
+                      窗口.结束时间 = 2
+                  End Sub)
+        走一拍()
+        Assert.Empty(截图文件(目录))
+        走一拍()
+        Assert.Single(截图文件(目录))
+        Assert.Equal(vbCrLf, File.ReadAllText(定时文件, GB))
+    End Sub
+
+#End Region
+
+#Region "任务（执行定时任务）"
+
+    ''' <summary>提前提醒：放音效、弹出倒计时窗口，到时交给 ExitWindowsEx（替身什么也不做）。</summary>
+    <Theory>
+    <InlineData(0, "关机")>
+    <InlineData(1, "注销")>
+    <InlineData(2, "重启")>
+    Public Sub 关机注销重启_先提醒倒数_到时交给系统(代码 As Integer, 名称 As String)
+        执行(代码 & "┃1┃0┃1┃")
+        Dim 提醒 As Form = 打开的窗体("Form")
+        Assert.Contains("1 秒后" & 名称, 夹.在界面(Function() 提醒.Controls(0).Text))
+        Assert.True(Clock.系统.是否正在播放音效)
+        Assert.True(等到(Function() 夹.在界面(Function() 提醒.IsDisposed)))
+        Thread.Sleep(300) ' 关窗后才退出系统：那里出错会让界面线程崩掉
+        Assert.True(夹.在界面(Function() 窗口.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub 报时_用所选语音报时()
+        Assert.True(夹.在界面(Function()
+                                  存任务(行(此刻条件(0, Now), "3┃2┃"))
+                                  调用(窗口, "项目倒计时")
+                                  Return Clock.系统.是否正在报时
+                              End Function))
+    End Sub
+
+    ''' <summary>锁屏类型“全部”：放出宠物鱼、飘泡泡；密码错不解锁，对了才解锁。</summary>
+    <Fact>
+    Public Sub 锁屏_宠物鱼和泡泡_密码错了不解锁()
+        Dim 鱼图 As New Bitmap(60, 20)
+        夹.在界面(Sub()
+                      CType(成员(窗口, "anm文件列表"), ArrayList).Add(New DFishShow.Animal(鱼图, 鱼图, Nothing, 2))
+                      CType(全局("anm文件名列表").GetValue(Nothing), ArrayList).Add("小丑鱼")
+                  End Sub)
+        Try
+            执行("4┃请输入密码┃" & Clock.密法.加密("8866", 888) & "┃┃1┃3┃30┃5┃")
+            Dim 锁屏 As Form = 打开的窗体("锁屏窗口")
+            Assert.True(Clock.屏幕.屏幕是否已锁())
+            Assert.Equal(5, CType(成员(锁屏, "泡泡"), RectangleF()).Length)
+            Dim 鱼 As Form = 打开的窗体("AnimalShow")
+            Assert.Equal("关闭小丑鱼", 夹.在界面(Function() CType(成员(鱼, "关闭菜单"), ToolStripItem).Text))
+
+            Dim 输入 = Sub(密码 As String) 夹.在界面(Sub()
+                                                      CType(成员(锁屏, "密码框"), TextBox).Text = 密码
+                                                      调用(锁屏, "密码框_KeyDown", 锁屏, New KeyEventArgs(Keys.Enter))
+                                                  End Sub)
+            输入("123")
+            Assert.Equal("密码错误，请重新输入", 夹.在界面(Function() CType(成员(锁屏, "说明"), Label).Text))
+            Assert.True(Clock.屏幕.屏幕是否已锁())
+            输入("8866")
+            Assert.False(Clock.屏幕.屏幕是否已锁())
+        Finally
+            全局("是否关闭宠物鱼").SetValue(Nothing, True) ' 主窗口的秒表见到已解锁就这样收起宠物
+            夹.在界面(Sub() CType(成员(窗口, "anm文件列表"), ArrayList).Clear())
+            CType(全局("anm文件名列表").GetValue(Nothing), ArrayList).Clear()
+        End Try
+    End Sub
+
+    ''' <summary>提醒：放音效、弹出提示窗口、震动时钟直到点它、弹出今天的备忘。</summary>
+    <Fact>
+    Public Sub 提醒_音效弹窗震动和今日备忘()
+        File.WriteAllText(Application.StartupPath & "/数据/日程备忘.bw", Format(Now, "yyyy年MM月dd日") & " 星期一┃交报告" & Chr(8) & "带伞┃" & vbCrLf, GB)
+        执行("5┃1┃大钟┃自定义的音频文件┃3┃1┃开会┃5┃1┃1┃7┃") ' 大钟一遍 2.5 秒
+        Assert.True(Clock.系统.是否正在播放音效)
+        Dim 弹窗 As Form = 打开的窗体("提醒窗口"), 备忘 As Form = 打开的窗体("日程备忘提醒窗口")
+        Assert.Equal("开会", CStr(成员(弹窗, "提示语")))
+        Assert.Equal("交报告" & vbCrLf & "带伞", CStr(成员(备忘, "提示语")))
+        Assert.InRange(CInt(成员(备忘, "时间")), 5, 7)
+        Dim 震动 As System.Windows.Forms.Timer = CType(成员(窗口, "项目震动时钟"), System.Windows.Forms.Timer)
+        Assert.True(夹.在界面(Function() 震动.Enabled))
+        夹.在界面(Sub() 调用(窗口, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+        Assert.True(等到(Function() 夹.在界面(Function() Not 震动.Enabled)))
+        Assert.True(等到(Function() 夹.在界面(Function() 弹窗.IsDisposed AndAlso 备忘.IsDisposed), 10000))
+    End Sub
+
+    <Fact>
+    Public Sub 提醒_自定义声音放够次数()
+        Dim 声音 As String = Path.Combine(Path.GetTempPath(), "zv8提醒.wav")
+        File.WriteAllBytes(声音, {0})
+        执行("5┃1┃自定义┃" & 声音 & "┃3┃0┃┃5┃0┃0┃5┃")
+        Assert.True(等到(Function() Not CBool(全局("正在播放音频").GetValue(Nothing))))
+        Assert.Equal(0, 窗口.自定义次数)
+    End Sub
+
+    ''' <summary>截图存为 文件夹\屏幕截图\yyyy年M月d日\yyyy年M月d日HH点mm分ss秒.jpg。</summary>
+    <Theory>
+    <InlineData(1)>
+    <InlineData(2)>
+    <InlineData(3)>
+    Public Sub 截图_全屏_活动窗口_指定区域(方式 As Integer)
+        Dim 目录 As String = Path.Combine(Path.GetTempPath(), "zv8_" & Guid.NewGuid().ToString("N"))
+        ' 没有窗口管理器时，活动窗口是指针下的窗口
+        Dim 活动 As Form = 夹.在界面(Function()
+                                       Dim f As New Form With {.FormBorderStyle = FormBorderStyle.None, .StartPosition = FormStartPosition.Manual, .Bounds = New Rectangle(100, 100, 120, 80)}
+                                       f.Show()
+                                       Cursor.Position = New Point(150, 150)
+                                       Return f
+                                   End Function)
+        执行("6┃" & 方式 & "┃10|20|30|40|90|┃" & 目录 & "┃")
+        夹.在界面(Sub() 活动.Close())
+        Dim 文件 As String = Assert.Single(截图文件(目录))
+        Using 图 As Image = Image.FromFile(文件)
+            Dim 应有 As Size = Choose(方式, Screen.PrimaryScreen.Bounds.Size, New Size(120, 80), New Size(30, 40))
+            Assert.Equal(应有, 图.Size)
+        End Using
+    End Sub
+
+    ''' <summary>按名称（去掉 .exe）关掉所有同名进程，别的不动。</summary>
+    <Fact>
+    Public Sub 关闭软件_关掉同名进程()
+        Dim 名称 As String = "zv8" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim 程序 As String = Path.Combine(Path.GetTempPath(), 名称)
+        File.Copy("/bin/sleep", 程序)
+        Dim 目标 As Process = Process.Start(程序, "60"), 别的 As Process = Process.Start("/bin/sleep", "60")
+        Try
+            执行("8┃" & 名称 & ".exe┃")
+            Assert.True(目标.WaitForExit(5000))
+            Assert.False(别的.HasExited)
+        Finally
+            If Not 目标.HasExited Then 目标.Kill()
+            别的.Kill()
+            File.Delete(程序)
+        End Try
+    End Sub
+
+    ''' <summary>运行软件、打开文件、打开网址交给 ShellExecute，关闭显示器交给 SendMessage；替身都不做事，只看走到了执行。</summary>
+    <Fact>
+    Public Sub 运行软件_打开文件_打开网址_关闭显示器_交给系统()
+        存任务(行(此刻条件(0, Now), "7┃/bin/true┃"), 行(此刻条件(0, Now), "9┃" & 定时文件 & "┃"),
+               行(此刻条件(0, Now), "10┃http://www.abc.com┃"), 行(此刻条件(0, Now), "11┃┃"))
+        走一拍()
+        Assert.Equal({True, True, True, True}, 窗口.项目序号.Take(4).ToArray())
+    End Sub
+
+#End Region
+
+End Class
