@@ -100,7 +100,7 @@ Public Class ScheduledTaskTests
 
     ''' <summary>存下任务行，由定时任务窗口的加载过程读进 主窗口.项目全称，已执行标记清零。</summary>
     Private Sub 存任务(ParamArray 行们() As String)
-        File.WriteAllText(定时文件, String.Join(vbCrLf, 行们) & vbCrLf, GB)
+        File.WriteAllText(定时文件, String.Concat(行们.Select(Function(x) x & vbCrLf)), GB)
         夹.在界面(Sub()
                       调用(定时任务夹具.默认窗体("定时任务窗口"), "定时列表框加载任务项目")
                       Array.Clear(窗口.项目序号, 0, 窗口.项目序号.Length)
@@ -251,7 +251,7 @@ Public Class ScheduledTaskTests
         Assert.Empty(截图文件(目录))
         走一拍()
         Assert.Single(截图文件(目录))
-        Assert.Equal(vbCrLf, File.ReadAllText(定时文件, GB))
+        Assert.Equal("", File.ReadAllText(定时文件, GB))
     End Sub
 
 #End Region
@@ -388,6 +388,146 @@ Public Class ScheduledTaskTests
                行(此刻条件(0, Now), "10┃http://www.abc.com┃"), 行(此刻条件(0, Now), "11┃┃"))
         走一拍()
         Assert.Equal({True, True, True, True}, 窗口.项目序号.Take(4).ToArray())
+    End Sub
+
+#End Region
+
+#Region "定时任务窗口与任务项目设置窗口"
+
+    Private Function 打开定时任务窗口() As Form
+        Return 夹.在界面(Function()
+                             CType(成员(窗口, "定时设置"), ToolStripItem).PerformClick()
+                             Return 定时任务夹具.默认窗体("定时任务窗口")
+                         End Function)
+    End Function
+
+    Private Function 表格文字(定时 As Form) As String()
+        Return 夹.在界面(Function() CType(成员(定时, "任务表格框"), ListView).Items.Cast(Of ListViewItem).Select(Function(i) i.Text & "/" & i.SubItems(1).Text).ToArray())
+    End Function
+
+    <Fact>
+    Public Sub 定时任务窗口_列出任务_删除所选_清空_整点报时开关()
+        Dim 第二行 As String = 行(此刻条件(2, Now.AddDays(1), "3"), "3┃0┃")
+        存任务(行(此刻条件(0, Now.AddDays(1)), "11┃┃"), 第二行)
+        Dim 定时 As Form = 打开定时任务窗口()
+        Assert.Equal({"条件0/备注", "条件2/备注"}, 表格文字(定时))
+        Assert.Null(窗口.ContextMenuStrip)
+
+        Dim 开关 As CheckBox = CType(成员(定时, "复选框1"), CheckBox)
+        Assert.True(夹.在界面(Function() 开关.Checked)) ' 首次启动的设置：开
+        夹.在界面(Sub() 调用(开关, "OnClick", EventArgs.Empty))
+        Assert.Equal("0", Clock.程序.读INI("系统配置", "整点提醒", "", Application.StartupPath & "/数据/配置.ini"))
+
+        夹.在界面(Sub()
+                      Dim 项 As ListViewItem = CType(成员(定时, "任务表格框"), ListView).Items(0)
+                      项.Focused = True
+                      项.Selected = True
+                  End Sub)
+        稍后(Sub() CType(成员(定时, "删除任务按钮"), Button).PerformClick())
+        回答(DialogResult.Yes)
+        Assert.True(等到(Function() 表格文字(定时).Length = 1))
+        Assert.Equal(第二行 & vbCrLf, File.ReadAllText(定时文件, GB))
+        Assert.Equal({第二行, ""}, 窗口.项目全称)
+
+        稍后(Sub() CType(成员(定时, "清空任务按钮"), Button).PerformClick())
+        回答(DialogResult.Yes)
+        Assert.True(等到(Function() 表格文字(定时).Length = 0))
+        Assert.Equal("", File.ReadAllText(定时文件, GB))
+        夹.在界面(Sub() 定时.Close())
+        Assert.Same(成员(窗口, "菜单"), 窗口.ContextMenuStrip)
+    End Sub
+
+    ''' <summary>添加“每天”（除外周六或周日）的提醒：提醒设置窗口填任务数据，存成一行，到点弹出提醒。</summary>
+    <Fact>
+    Public Sub 任务项目设置窗口_每天提醒_存成一行_到点弹出()
+        存任务()
+        Dim 定时 As Form = 打开定时任务窗口()
+        稍后(Sub() CType(成员(定时, "添加任务按钮"), Button).PerformClick())
+        Dim 编辑 As Form = 等窗体("任务项目设置窗口")
+        Dim 除外 As String = If(Now.DayOfWeek = DayOfWeek.Saturday, "复选框3", "复选框2")
+        Dim 时间 As String = 夹.在界面(Function()
+                                         成员(编辑, 除外).Checked = True
+                                         成员(编辑, "时间框2").Value = Now.AddSeconds(3)
+                                         成员(编辑, "备注文本框").Text = "喝水"
+                                         Return CStr(成员(编辑, "时间框2").Text)
+                                     End Function)
+        稍后(Sub() 成员(编辑, "任务框").SelectedIndex = 5)
+        Dim 提醒设置 As Form = 等窗体("提醒设置窗口")
+        夹.在界面(Sub()
+                      成员(提醒设置, "复选框1").Checked = False ' 不放声音、不震动、不显示备忘
+                      成员(提醒设置, "复选框3").Checked = False
+                      成员(提醒设置, "复选框4").Checked = False
+                      成员(提醒设置, "提示文本框").Text = "该喝水了"
+                      成员(提醒设置, "数字框2").Value = 3
+                      CType(成员(提醒设置, "确定按钮"), Button).PerformClick()
+                  End Sub)
+        稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
+        回答(DialogResult.No)
+        Assert.True(等到(Function() 夹.在界面(Function() 编辑.IsDisposed)))
+
+        Dim 应存 As String = 行("1┃每天" & 时间 & "执行提醒┃" & If(除外 = "复选框2", "6|8|", "8|0|") & "┃" & 时间 & "┃喝水┃",
+                               "5┃0┃闹铃┃自定义的音频文件┃10┃1┃该喝水了┃3┃0┃0┃60┃")
+        Assert.Equal(应存 & vbCrLf, File.ReadAllText(定时文件, GB))
+        Assert.Equal({"每天" & 时间 & "执行提醒/喝水"}, 表格文字(定时))
+        Assert.True(等到(Function()
+                            走一拍()
+                            Return 打开的窗体("提醒窗口") IsNot Nothing
+                        End Function, 8000))
+        Assert.Equal("该喝水了", CStr(成员(打开的窗体("提醒窗口"), "提示语")))
+        夹.在界面(Sub() 定时.Close())
+    End Sub
+
+    ''' <summary>锁屏、截图、网址三个对话框填的任务数据，以及此日、每周、开机、现在开始等待的条件，都是项目倒计时读的格式。</summary>
+    <Fact>
+    Public Sub 任务项目设置窗口_各对话框与条件_存成项目倒计时读的格式()
+        存任务()
+        Dim 定时 As Form = 打开定时任务窗口()
+        稍后(Sub() CType(成员(定时, "添加任务按钮"), Button).PerformClick())
+        Dim 编辑 As Form = 等窗体("任务项目设置窗口")
+        Dim 添加 = Sub(单选框 As String, 任务 As Integer, 填写 As Action(Of Form), 对话框 As String, 继续 As DialogResult)
+                     夹.在界面(Sub() 成员(编辑, 单选框).Checked = True)
+                     稍后(Sub() 成员(编辑, "任务框").SelectedIndex = 任务)
+                     Dim 框 As Form = 等窗体(对话框)
+                     夹.在界面(Sub() 填写(框))
+                     稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
+                     回答(继续)
+                 End Sub
+        Dim 时刻 As String = 夹.在界面(Function() 成员(编辑, "日期框1").Text & " " & 成员(编辑, "时间框1").Text)
+        添加("单选框1", 10, Sub(框)
+                              成员(框, "文本框1").Text = "不是网址"
+                              稍后(Sub() CType(成员(框, "确定按钮"), Button).PerformClick())
+                          End Sub, "网址设置窗口", DialogResult.Yes)
+        ' 上面回答的是“请输入正确的URL地址”，网址框已清空
+        Dim 网址 As Form = 打开的窗体("网址设置窗口")
+        夹.在界面(Sub()
+                      成员(网址, "文本框1").Text = "http://www.abc.com/x"
+                      CType(成员(网址, "确定按钮"), Button).PerformClick()
+                  End Sub)
+        稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
+        回答(DialogResult.Yes)
+        添加("单选框3", 4, Sub(框)
+                             成员(框, "提示文本框").Text = "午休中"
+                             成员(框, "密码文本框").Text = "8866"
+                             成员(框, "单选框2").Checked = True
+                             CType(成员(框, "确定按钮"), Button).PerformClick()
+                         End Sub, "锁屏设置窗口", DialogResult.Yes)
+        添加("单选框6", 6, Sub(框) CType(成员(框, "确定按钮"), Button).PerformClick(), "截图设置窗口", DialogResult.Yes)
+        添加("单选框9", 10, Sub(框)
+                              成员(框, "文本框1").Text = "www.abc.cn"
+                              CType(成员(框, "确定按钮"), Button).PerformClick()
+                          End Sub, "网址设置窗口", DialogResult.No)
+        Assert.True(等到(Function() 夹.在界面(Function() 编辑.IsDisposed)))
+
+        Dim 行们() As String = Split(File.ReadAllText(定时文件, GB), vbCrLf)
+        Assert.Equal(4, 行们.Length)
+        Assert.Equal(行("0┃此日" & 时刻 & "执行打开网址┃┃" & 时刻 & "┃┃", "10┃http://www.abc.com/x┃"), 行们(0))
+        Assert.Equal("2┃每周" & Format(Now, "dddd"), Split(行们(1), Chr(8))(0).Substring(0, 7))
+        Assert.Equal(CInt(Now.DayOfWeek), CInt(Split(行们(1), "┃")(2)))
+        Assert.Equal("4┃午休中┃" & Clock.密法.加密("8866", 888) & "┃┃1┃2┃50┃10┃", Split(行们(1), Chr(8))(1))
+        Assert.Equal(行("5┃电脑开机60分钟后执行全屏截图┃┃3600┃┃", "6┃1┃0|0|0|0|50|┃" & Application.StartupPath & "┃"), 行们(2))
+        Assert.Equal(行("8┃现在开始等待30分钟后执行打开网址┃┃1800┃┃", "10┃www.abc.cn┃"), 窗口.开始等待全称)
+        Assert.Equal(1800, 窗口.结束时间)
+        夹.在界面(Sub() 定时.Close())
     End Sub
 
 #End Region

@@ -143,7 +143,7 @@ Public Class 定时任务窗口
                         My.Computer.FileSystem.WriteAllText(定时文件路径, "", False, System.Text.Encoding.GetEncoding("gb2312"))
                         For Each obj As Object In 定时列表框.Items
                             sw = My.Computer.FileSystem.OpenTextFileWriter(定时文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-                            sw.WriteLine(obj)
+                            sw.Write(obj & vbCrLf)
                             sw.Close()
                         Next
                         sr = My.Computer.FileSystem.ReadAllText(定时文件路径, System.Text.Encoding.GetEncoding("gb2312"))

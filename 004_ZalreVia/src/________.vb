@@ -388,7 +388,7 @@ Public Class 任务项目设置窗口
 
             Dim 任务 As System.IO.StreamWriter
             任务 = My.Computer.FileSystem.OpenTextFileWriter(定时文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-            任务.WriteLine(条件参数 & ChrW(8) & 任务参数 & ChrW(8))
+            任务.Write(条件参数 & ChrW(8) & 任务参数 & ChrW(8) & vbCrLf)
             任务.Close()
             定时任务窗口.清空任务按钮.Enabled = True
 
