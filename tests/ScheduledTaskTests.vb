@@ -56,6 +56,9 @@ Public Class 定时任务夹具
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each 目录 As String In Directory.GetDirectories(Path.GetTempPath(), "zv8_*") ' 截图任务的目录
+            Directory.Delete(目录, True)
+        Next
         窗口.BeginInvoke(New Action(Sub() Application.ExitThread()))
         界面线程.Join(5000)
     End Sub
@@ -154,7 +157,9 @@ Public Class ScheduledTaskTests
     ''' <summary>回答弹出的 MsgBox。</summary>
     Private Sub 回答(结果 As DialogResult)
         Dim 框 As Form = 等窗体("MessageBoxForm")
-        夹.在界面(Sub() 框.DialogResult = 结果)
+        Do
+            夹.在界面(Sub() 框.DialogResult = 结果)
+        Loop Until 等到(Function() 夹.在界面(Function() Not 框.Visible), 1000)
     End Sub
 
     Private Sub 稍后(做 As Action)
@@ -203,25 +208,20 @@ Public Class ScheduledTaskTests
         Assert.Empty(截图文件(目录))
     End Sub
 
-    <Fact>
-    Public Sub 开机后N秒_到那一秒执行()
+    ''' <summary>开机后 N 秒（TickCount 的整秒）、连续空闲 N 秒：到那一秒执行，别的秒数不执行。</summary>
+    <Theory>
+    <InlineData(5)>
+    <InlineData(6)>
+    Public Sub 开机后或空闲N秒_到那一秒执行(代码 As Integer)
         Dim 到 As String = Nothing, 不到 As String = Nothing
+        Dim 读秒 = Function() If(代码 = 5, Environment.TickCount \ 1000, Clock.系统.获取空闲时间())
         夹.在界面(Sub()
-                      Dim 秒 As Integer = Environment.TickCount \ 1000
-                      存任务(行(秒数条件(5, 秒 + 5), 截图任务(不到)), 行(秒数条件(5, 秒), 截图任务(到)))
-                      调用(窗口, "项目倒计时")
-                  End Sub)
-        Assert.Single(截图文件(到))
-        Assert.Empty(截图文件(不到))
-    End Sub
-
-    <Fact>
-    Public Sub 连续空闲N秒_空闲够了执行()
-        Dim 到 As String = Nothing, 不到 As String = Nothing
-        夹.在界面(Sub()
-                      Dim 秒 As Integer = Clock.系统.获取空闲时间()
-                      存任务(行(秒数条件(6, 秒 + 100), 截图任务(不到)), 行(秒数条件(6, 秒), 截图任务(到)))
-                      调用(窗口, "项目倒计时")
+                      Dim 秒 As Integer
+                      Do ' 跨了秒就再来一次
+                          秒 = 读秒()
+                          存任务(行(秒数条件(代码, 秒 + 100), 截图任务(不到)), 行(秒数条件(代码, 秒), 截图任务(到)))
+                          调用(窗口, "项目倒计时")
+                      Loop Until 读秒() = 秒
                   End Sub)
         Assert.Single(截图文件(到))
         Assert.Empty(截图文件(不到))
