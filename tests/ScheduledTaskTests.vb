@@ -17,9 +17,7 @@ Public Class 定时任务夹具
 
     Public Sub New()
         If Directory.Exists(Application.StartupPath & "/数据") Then Directory.Delete(Application.StartupPath & "/数据", True)
-        ' 首次启动写的设置；面板图片路径改用“/”：Mono 的 Image.FromFile 不认“\”，否则启动时弹框并关窗。
         ZalreVia.程序辅助类.生成配置文件()
-        Clock.程序.写INI("系统配置", "图片路径", "/界面/32位Png格式/水晶球_蓝.png", Application.StartupPath & "/数据/配置.ini")
         Dim 就绪 As New ManualResetEvent(False)
         界面线程 = New Thread(Sub()
                               窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
