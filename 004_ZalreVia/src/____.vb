@@ -204,7 +204,7 @@ Public Class 万年历设置窗口
                 My.Computer.FileSystem.WriteAllText(节日文件路径, "", False, System.Text.Encoding.GetEncoding("gb2312"))
                 For Each z In 节日列表框.Items
                     节日记录 = My.Computer.FileSystem.OpenTextFileWriter(节日文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-                    节日记录.WriteLine(z)
+                    节日记录.Write(z & vbCrLf)
                     节日记录.Close()
                 Next
                 初始化节日()

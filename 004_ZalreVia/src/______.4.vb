@@ -184,7 +184,7 @@ Public Class 添加节日窗口
                     Dim s
                     For Each s In 万年历设置窗口.节日列表框.Items
                         Dim ts As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(节日文件路径, True, Encoding.GetEncoding("gb2312"))
-                        ts.WriteLine(s)
+                        ts.Write(s & vbCrLf)
                         ts.Close()
                     Next
                     初始化节日()
@@ -223,7 +223,7 @@ Public Class 添加节日窗口
                     Dim s
                     For Each s In 万年历设置窗口.节日列表框.Items
                         Dim ts As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(节日文件路径, True, Encoding.GetEncoding("gb2312"))
-                        ts.WriteLine(s)
+                        ts.Write(s & vbCrLf)
                         ts.Close()
                     Next
                     初始化节日()
@@ -232,8 +232,8 @@ Public Class 添加节日窗口
 
             '星期节日
             If 单选框3.Checked Then
-                ' The key is the two-digit month, then the occurrence 1 to 6 (5 is last, 6 is
-                ' second to last), then the weekday 0 (Sunday) to 6. The second Sunday of May
+                ' The key is the two-digit month, then the occurrence 1 to 6 (5 is second to last,
+                ' 6 is last, as the calendar looks them up), then the weekday 0 (Sunday) to 6. The second Sunday of May
                 ' gives "0520".
                 Dim 月 As String
                 Dim 星期 As String
@@ -247,7 +247,7 @@ Public Class 添加节日窗口
                     月 = "0" & (下拉框3.SelectedIndex + (1).ToString("00"))
                 End If
 
-                第几个 = 下拉框4.SelectedIndex + 1
+                第几个 = Mid("123465", 下拉框4.SelectedIndex + 1, 1)
                 星期 = 下拉框5.SelectedIndex
 
                 数据 = 月 & 第几个 & 星期 & "┃" & 起始年份框.Value & "┆" & 名称 & "|┃"
@@ -269,7 +269,7 @@ Public Class 添加节日窗口
                     Dim s
                     For Each s In 万年历设置窗口.节日列表框.Items
                         Dim ts As IO.StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(节日文件路径, True, Encoding.GetEncoding("gb2312"))
-                        ts.WriteLine(s)
+                        ts.Write(s & vbCrLf)
                         ts.Close()
                     Next
                     初始化节日()

@@ -215,7 +215,8 @@ Partial Public Class 天气城市设置窗口
     End Sub
 
     Private Sub 确定按钮_Click(sender As Object, e As EventArgs) Handles 确定按钮.Click
-        程序.写INI("系统配置", "天气地址信息", 省份框.Text & "|" & 城市框.Text & "|" & 区县框.Text & "|" & 省份框.SelectedIndex & "|" & 城市框.SelectedIndex & "|" & 区县框.SelectedIndex & "|http://www.weather.com.cn/weather1d/" & 编号框.Text & ".shtml|", 配置文件路径)
+        ' The weather site's address (…/weather1d/) is kept from the stored setting, so a run can point it at 127.0.0.1.
+        程序.写INI("系统配置", "天气地址信息", 省份框.Text & "|" & 城市框.Text & "|" & 区县框.Text & "|" & 省份框.SelectedIndex & "|" & 城市框.SelectedIndex & "|" & 区县框.SelectedIndex & "|" & Strings.Left(Split(天气城市, "|")(6), InStrRev(Split(天气城市, "|")(6), "/")) & 编号框.Text & ".shtml|", 配置文件路径)
         主窗口.获取天气信息()
         Me.Close()
     End Sub

@@ -139,7 +139,7 @@ Public Class 日程备忘设置窗口
                 For Each Newstr As Object In 备忘列表框.Items
                     Dim file As System.IO.StreamWriter
                     file = My.Computer.FileSystem.OpenTextFileWriter(备忘文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-                    file.WriteLine(Newstr)
+                    file.Write(Newstr & vbCrLf)
                     file.Close()
                 Next
             End If
@@ -152,7 +152,7 @@ Public Class 日程备忘设置窗口
                     For Each Newstr As Object In 备忘列表框.Items
                         Dim file As System.IO.StreamWriter
                         file = My.Computer.FileSystem.OpenTextFileWriter(备忘文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-                        file.WriteLine(Newstr)
+                        file.Write(Newstr & vbCrLf)
                         file.Close()
                     Next
                 End If
@@ -204,7 +204,7 @@ Public Class 日程备忘设置窗口
                 For Each Newstr As Object In 备忘列表框.Items
                     Dim file As System.IO.StreamWriter
                     file = My.Computer.FileSystem.OpenTextFileWriter(备忘文件路径, True, System.Text.Encoding.GetEncoding("gb2312"))
-                    file.WriteLine(Newstr)
+                    file.Write(Newstr & vbCrLf)
                     file.Close()
                 Next
             End If
