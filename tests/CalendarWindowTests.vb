@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports System.Threading
 
 ''' <summary>
-''' 像主窗口首次启动那样生成 数据\ 下的配置、节日和备忘文件并读入节日（主窗口只建不显示），
+''' 像主窗口首次启动那样生成 数据\ 下的配置、节日和备忘文件并读入节日（主窗口只建不显示；先前的测试取到的天气随 数据\ 一起作废），
 ''' 再在专用的 STA 线程上从主窗口的菜单打开万年历，运行消息循环。
 ''' </summary>
 Public Class 万年历夹具
@@ -16,6 +16,7 @@ Public Class 万年历夹具
         If Directory.Exists(Path.Combine(Application.StartupPath, "数据")) Then Directory.Delete(Path.Combine(Application.StartupPath, "数据"), True)
         ZalreVia.程序辅助类.生成配置文件() : ZalreVia.程序辅助类.创建节日文件() : ZalreVia.程序辅助类.创建备忘文件()
         ZalreVia.节日相关.初始化节日()
+        GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField("获取天气信息是否成功", 全部).SetValue(Nothing, False)
         Dim 就绪 As New ManualResetEvent(False)
         线程 = New Thread(Sub()
                             主 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
@@ -44,9 +45,23 @@ Public Class 万年历夹具
         Return CType(窗体集.GetType().GetProperty(名称, 全部).GetValue(窗体集), Form)
     End Function
 
+    ''' <summary>
+    ''' 给界面线程最里层的消息循环发 WM_QUIT（发给线程自己的 桥；Application.ExitThread 在 Mono 下
+    ''' 把它发到别的线程建的窗口上，这个线程收不到）。须在界面线程上调用。
+    ''' </summary>
+    Public Sub 结束一层循环()
+        Dim 平台 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim 消息类型 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        平台.GetMethod("PostMessage", 全部, Nothing, {GetType(IntPtr), 消息类型, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {桥.Handle, [Enum].ToObject(消息类型, &H12), IntPtr.Zero, IntPtr.Zero})
+    End Sub
+
+    ''' <summary>关上万年历，再一层层结束消息循环直到界面线程退出，免得它在后面的测试里还在抢 X 事件。</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        桥.BeginInvoke(New Action(Sub() Application.ExitThread()))
-        线程.Join(5000)
+        桥.Invoke(New Action(Sub() 默认窗体("万年历窗口").Close()))
+        For 次 As Integer = 1 To 20
+            桥.BeginInvoke(New Action(AddressOf 结束一层循环))
+            If 线程.Join(500) Then Exit For
+        Next
     End Sub
 End Class
 
@@ -127,11 +142,7 @@ Public Class CalendarWindowTests
         For 次 As Integer = 1 To 25
             If 已返回(窗).WaitOne(20) Then Return
         Next
-        界面(Sub()
-               Dim 平台 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-               Dim 消息类型 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
-               平台.GetMethod("PostMessage", 全部, Nothing, {GetType(IntPtr), 消息类型, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {历.Handle, [Enum].ToObject(消息类型, &H12), IntPtr.Zero, IntPtr.Zero})
-           End Sub)
+        界面(AddressOf 夹.结束一层循环)
         等到(Function() 已返回(窗).WaitOne(0))
     End Sub
 
