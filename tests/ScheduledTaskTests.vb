@@ -114,7 +114,6 @@ Public Class ScheduledTaskTests
 
     ''' <summary>存一个“此日·此刻”的任务并走一拍，即交给 执行定时任务。</summary>
     Private Sub 执行(任务 As String)
-        If Now.Millisecond > 200 Then Thread.Sleep(1000 - Now.Millisecond)   ' 存的是这一秒，别让走一拍落到下一秒
         存任务(行(此刻条件(0, Now), 任务))
         走一拍()
     End Sub

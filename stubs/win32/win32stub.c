@@ -26,6 +26,7 @@
 #include <X11/extensions/shape.h>
 #include <X11/extensions/scrnsaver.h>
 #include <ctype.h>
+#include <errno.h>
 #include <malloc.h>
 #include <poll.h>
 #include <pthread.h>
@@ -1357,7 +1358,12 @@ EXPORT BOOL WINAPI PlaySoundA(char *pszSound, HANDLE hmod, DWORD fdwSound)
             size = *(uint32_t *)(pszSound + off + 4);
             if (memcmp(pszSound + off, "data", 4) == 0) break;
         }
-        if (byteRate) usleep((useconds_t)((uint64_t)size * 1000000 / byteRate));
+        if (byteRate) {
+            /* Mono's collector stops threads with signals; the sleep goes on after each one. */
+            uint64_t ns = (uint64_t)size * 1000000000 / byteRate;
+            struct timespec left = { (time_t)(ns / 1000000000), (long)(ns % 1000000000) };
+            while (nanosleep(&left, &left) == -1 && errno == EINTR) {}
+        }
     }
     return 1;
 }
