@@ -77,9 +77,7 @@ Public Class CalendarWindowTests
 #Region "辅助"
 
     Private Shared Function 成员(对象 As Object, 名称 As String) As Object
-        Dim 属性 As PropertyInfo = 对象.GetType().GetProperty(名称, 全部)
-        If 属性 IsNot Nothing Then Return 属性.GetValue(对象)
-        Return 对象.GetType().GetField(名称, 全部).GetValue(对象)
+        Return 定时任务夹具.成员(对象, 名称)
     End Function
 
     Private Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
