@@ -1,6 +1,7 @@
 Imports System.IO
 Imports System.Reflection
 Imports System.Threading
+Imports 主窗口夹具
 
 ''' <summary>
 ''' 像主窗口首次启动那样生成 数据\ 下的配置、节日和备忘文件并读入节日（主窗口只建不显示；先前的测试取到的天气随 数据\ 一起作废），
@@ -19,10 +20,9 @@ Public Class 万年历夹具
         GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField("获取天气信息是否成功", 全部).SetValue(Nothing, False)
         Dim 就绪 As New ManualResetEvent(False)
         线程 = New Thread(Sub()
-                            主 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
+                            主 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
                             桥 = New Control
-                            桥.CreateControl()
-                            Dim 句柄 As IntPtr = 桥.Handle
+                            Dim 句柄 As IntPtr = 桥.Handle      ' 在这个线程上建出窗口
                             CType(主.GetType().GetProperty("万年历", 全部).GetValue(主), ToolStripItem).PerformClick()
                             ' 心跳：Invoke 不经模态循环，窗口消息才让它察觉所开的窗口已关上
                             Dim 心跳 As New System.Windows.Forms.Timer With {.Interval = 50}
@@ -38,30 +38,10 @@ Public Class 万年历夹具
 
     Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>主程序某个窗体类的默认实例（My.Forms.X），须在界面线程上调用。</summary>
-    Public Shared Function 默认窗体(名称 As String) As Form
-        Dim 项目 As Type = GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.My.MyProject")
-        Dim 窗体集 As Object = 项目.GetProperty("Forms", 全部).GetValue(Nothing)
-        Return CType(窗体集.GetType().GetProperty(名称, 全部).GetValue(窗体集), Form)
-    End Function
-
-    ''' <summary>
-    ''' 给界面线程最里层的消息循环发 WM_QUIT（发给线程自己的 桥；Application.ExitThread 在 Mono 下
-    ''' 把它发到别的线程建的窗口上，这个线程收不到）。须在界面线程上调用。
-    ''' </summary>
-    Public Sub 结束一层循环()
-        Dim 平台 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
-        Dim 消息类型 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
-        平台.GetMethod("PostMessage", 全部, Nothing, {GetType(IntPtr), 消息类型, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {桥.Handle, [Enum].ToObject(消息类型, &H12), IntPtr.Zero, IntPtr.Zero})
-    End Sub
-
-    ''' <summary>关上万年历，再一层层结束消息循环直到界面线程退出，免得它在后面的测试里还在抢 X 事件。</summary>
+    ''' <summary>关上万年历，再结束界面线程。</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        桥.Invoke(New Action(Sub() 默认窗体("万年历窗口").Close()))
-        For 次 As Integer = 1 To 20
-            桥.BeginInvoke(New Action(AddressOf 结束一层循环))
-            If 线程.Join(500) Then Exit For
-        Next
+        桥.Invoke(New Action(Sub() 主窗口夹具.默认窗体("万年历窗口").Close()))
+        主窗口夹具.结束界面线程(桥, 线程)
     End Sub
 End Class
 
@@ -76,13 +56,6 @@ Public Class CalendarWindowTests
 
 #Region "辅助"
 
-    Private Shared Function 成员(对象 As Object, 名称 As String) As Object
-        Return 定时任务夹具.成员(对象, 名称)
-    End Function
-
-    Private Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
-        Return 对象.GetType().GetMethod(名称, 全部).Invoke(对象, 参数)
-    End Function
 
     Private Function 界面(Of T)(做 As Func(Of T)) As T
         Return CType(夹.桥.Invoke(做), T)
@@ -93,7 +66,7 @@ Public Class CalendarWindowTests
     End Sub
 
     Private Shared Function 历() As Form
-        Return 万年历夹具.默认窗体("万年历窗口")
+        Return 主窗口夹具.默认窗体("万年历窗口")
     End Function
 
     ''' <summary>万年历上某个控件的文字（在界面线程上读）。</summary>
@@ -140,7 +113,7 @@ Public Class CalendarWindowTests
         For 次 As Integer = 1 To 25
             If 已返回(窗).WaitOne(20) Then Return
         Next
-        界面(AddressOf 夹.结束一层循环)
+        界面(Sub() 主窗口夹具.结束一层循环(夹.桥))
         等到(Function() 已返回(窗).WaitOne(0))
     End Sub
 

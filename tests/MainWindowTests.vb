@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Text
 Imports System.Threading
+Imports 主窗口夹具
 
 ' 主窗口（京鼎石英钟的启动窗口）各项功能的测试。窗口和它打开的窗口都在夹具的界面线程上建立并
 ' 运行消息循环（VB 的默认窗体实例按线程区分），测试通过 在界面 把操作交给那个线程执行。
@@ -55,8 +56,41 @@ Public Class 主窗口夹具
         Return CType(窗体集.GetType().GetProperty(名称, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(窗体集), Form)
     End Function
 
+    ''' <summary>窗体的控件或字段（设计器生成的 Friend WithEvents 成员）。</summary>
+    Public Shared Function 成员(对象 As Object, 名称 As String) As Object
+        Dim 属性 As PropertyInfo = 对象.GetType().GetProperty(名称, 全部)
+        If 属性 IsNot Nothing Then Return 属性.GetValue(对象)
+        Return 对象.GetType().GetField(名称, 全部).GetValue(对象)
+    End Function
+
+    ''' <summary>对象的方法（多为 Private 的事件处理过程）。</summary>
+    Public Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
+        Return 对象.GetType().GetMethod(名称, 全部).Invoke(对象, 参数)
+    End Function
+
+    Private Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+
     ''' <summary>
-    ''' 先停掉会开画图线程的两个计时器，让已开的画图线程做完，再关掉主窗口（它收起托盘图标）并结束界面线程。
+    ''' 给 窗 所在线程最里层的消息循环发 WM_QUIT，经 窗 送达（Mono 下 Application.ExitThread 把它发到
+    ''' 别的线程建的窗口上，这个线程收不到）。须在那个线程上调用，窗 须是它上面未销毁的窗口。
+    ''' </summary>
+    Public Shared Sub 结束一层循环(窗 As Control)
+        Dim 平台 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI")
+        Dim 消息类型 As Type = GetType(Form).Assembly.GetType("System.Windows.Forms.Msg")
+        平台.GetMethod("PostMessage", 全部, Nothing, {GetType(IntPtr), 消息类型, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing, {窗.Handle, [Enum].ToObject(消息类型, &H12), IntPtr.Zero, IntPtr.Zero})
+    End Sub
+
+    ''' <summary>一层层结束 窗 所在线程的消息循环，直到线程退出，免得它在后面的测试里还在抢 X 事件。</summary>
+    Public Shared Sub 结束界面线程(窗 As Control, 线程 As Thread)
+        For 次 As Integer = 1 To 20
+            窗.BeginInvoke(New Action(Sub() 结束一层循环(窗)))
+            If 线程.Join(500) Then Exit For
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' 先停掉会开画图线程的两个计时器，让已开的画图线程做完，再关掉主窗口（它收起托盘图标）并结束界面线程
+    ''' （经同一线程上新建的一个控件，主窗口已销毁）。
     ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         在界面(Sub()
@@ -65,11 +99,13 @@ Public Class 主窗口夹具
                   Next
               End Sub)
         Thread.Sleep(500)
-        在界面(Sub()
-                  窗口.Close()
-                  Application.ExitThread()
-              End Sub)
-        界面线程.Join(5000)
+        Dim 桥 As Control = 在界面(Function()
+                                     窗口.Close()
+                                     Dim 控件 As New Control
+                                     Dim 句柄 As IntPtr = 控件.Handle      ' 在这个线程上建出窗口
+                                     Return 控件
+                                 End Function)
+        结束界面线程(桥, 界面线程)
     End Sub
 End Class
 
@@ -101,16 +137,6 @@ Public Class MainWindowTests
         Clock.程序.写INI("系统配置", 键, 值, 配置文件)
     End Sub
 
-    ''' <summary>窗体的控件或字段（设计器生成的 Friend WithEvents 成员）。</summary>
-    Private Shared Function 成员(对象 As Object, 名称 As String) As Object
-        Dim 属性 As PropertyInfo = 对象.GetType().GetProperty(名称, 全部)
-        If 属性 IsNot Nothing Then Return 属性.GetValue(对象)
-        Return 对象.GetType().GetField(名称, 全部).GetValue(对象)
-    End Function
-
-    Private Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
-        Return 对象.GetType().GetMethod(名称, 全部).Invoke(对象, 参数)
-    End Function
 
     ''' <summary>系统配置模块（Friend）中的全局变量。</summary>
     Private Shared Function 全局(名称 As String) As FieldInfo

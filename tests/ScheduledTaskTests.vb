@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Text
 Imports System.Threading
+Imports 主窗口夹具
 
 ' 定时任务（菜单“定时设置”）：定时任务窗口、任务项目设置窗口和它的对话框，项目倒计时按条件触发，
 ' 执行定时任务完成任务。主窗口在夹具的界面线程上运行，它的 Timer1 停着，测试自己调 项目倒计时 走一拍。
@@ -20,9 +21,9 @@ Public Class 定时任务夹具
         ZalreVia.程序辅助类.生成配置文件()
         Dim 就绪 As New ManualResetEvent(False)
         界面线程 = New Thread(Sub()
-                              窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
+                              窗口 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
                               窗口.Show()
-                              CType(成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
+                              CType(主窗口夹具.成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
                               就绪.Set()
                               Application.Run()
                           End Sub)
@@ -31,19 +32,6 @@ Public Class 定时任务夹具
         界面线程.Start()
         就绪.WaitOne(60000)
     End Sub
-
-    ''' <summary>主程序某个窗体类的默认实例（My.Forms.X），须在界面线程上调用。</summary>
-    Public Shared Function 默认窗体(名称 As String) As Form
-        Dim 窗体集 As Object = GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.My.MyProject").GetProperty("Forms", 全部).GetValue(Nothing)
-        Return CType(窗体集.GetType().GetProperty(名称, 全部).GetValue(窗体集), Form)
-    End Function
-
-    ''' <summary>对象的字段或属性（设计器的 WithEvents 控件是属性）。</summary>
-    Public Shared Function 成员(对象 As Object, 名称 As String) As Object
-        Dim 属性 As PropertyInfo = 对象.GetType().GetProperty(名称, 全部)
-        If 属性 IsNot Nothing Then Return 属性.GetValue(对象)
-        Return 对象.GetType().GetField(名称, 全部).GetValue(对象)
-    End Function
 
     Public Function 在界面(Of T)(做 As Func(Of T)) As T
         Return CType(窗口.Invoke(做), T)
@@ -57,8 +45,7 @@ Public Class 定时任务夹具
         For Each 目录 As String In Directory.GetDirectories(Path.GetTempPath(), "zv8_*") ' 截图任务的目录
             Directory.Delete(目录, True)
         Next
-        窗口.BeginInvoke(New Action(Sub() Application.ExitThread()))
-        界面线程.Join(5000)
+        主窗口夹具.结束界面线程(窗口, 界面线程)
     End Sub
 End Class
 
@@ -82,13 +69,6 @@ Public Class ScheduledTaskTests
     Private Shared ReadOnly 定时文件 As String = Application.StartupPath & "/数据/定时设置.ds"
     Private Shared ReadOnly GB As Encoding = Encoding.GetEncoding("gb2312")
 
-    Private Shared Function 成员(对象 As Object, 名称 As String) As Object
-        Return 定时任务夹具.成员(对象, 名称)
-    End Function
-
-    Private Shared Function 调用(对象 As Object, 名称 As String, ParamArray 参数() As Object) As Object
-        Return 对象.GetType().GetMethod(名称, 定时任务夹具.全部).Invoke(对象, 参数)
-    End Function
 
     Private Shared Function 全局(名称 As String) As FieldInfo
         Return GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField(名称, 定时任务夹具.全部)
@@ -103,7 +83,7 @@ Public Class ScheduledTaskTests
     Private Sub 存任务(ParamArray 行们() As String)
         File.WriteAllText(定时文件, String.Concat(行们.Select(Function(x) x & vbCrLf)), GB)
         夹.在界面(Sub()
-                      调用(定时任务夹具.默认窗体("定时任务窗口"), "定时列表框加载任务项目")
+                      调用(主窗口夹具.默认窗体("定时任务窗口"), "定时列表框加载任务项目")
                       Array.Clear(窗口.项目序号, 0, 窗口.项目序号.Length)
                   End Sub)
     End Sub
@@ -395,7 +375,7 @@ Public Class ScheduledTaskTests
     Private Function 打开定时任务窗口() As Form
         Return 夹.在界面(Function()
                              CType(成员(窗口, "定时设置"), ToolStripItem).PerformClick()
-                             Return 定时任务夹具.默认窗体("定时任务窗口")
+                             Return 主窗口夹具.默认窗体("定时任务窗口")
                          End Function)
     End Function
 
