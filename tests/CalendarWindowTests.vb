@@ -18,8 +18,7 @@ Public Class 万年历夹具
         ZalreVia.程序辅助类.生成配置文件() : ZalreVia.程序辅助类.创建节日文件() : ZalreVia.程序辅助类.创建备忘文件()
         ZalreVia.节日相关.初始化节日()
         GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField("获取天气信息是否成功", 全部).SetValue(Nothing, False)
-        Dim 就绪 As New ManualResetEvent(False)
-        线程 = New Thread(Sub()
+        线程 = 启动界面线程(Sub()
                             主 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
                             桥 = New Control
                             Dim 句柄 As IntPtr = 桥.Handle      ' 在这个线程上建出窗口
@@ -27,13 +26,7 @@ Public Class 万年历夹具
                             ' 心跳：Invoke 不经模态循环，窗口消息才让它察觉所开的窗口已关上
                             Dim 心跳 As New System.Windows.Forms.Timer With {.Interval = 50}
                             心跳.Start()
-                            就绪.Set()
-                            Application.Run()
                         End Sub)
-        线程.IsBackground = True
-        线程.SetApartmentState(ApartmentState.STA)
-        线程.Start()
-        就绪.WaitOne(60000)
     End Sub
 
     Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic

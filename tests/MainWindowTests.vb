@@ -21,8 +21,7 @@ Public Class 主窗口夹具
         For Each 目录 As String In {"数据", "界面"}
             If Directory.Exists(Path.Combine(Application.StartupPath, 目录)) Then Directory.Delete(Path.Combine(Application.StartupPath, 目录), True)
         Next
-        Dim 就绪 As New ManualResetEvent(False)
-        界面线程 = New Thread(Sub()
+        界面线程 = 启动界面线程(Sub()
                               窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                               窗口.Show()
                               ' 启动时开出的取天气线程会在它自己的线程上建万年历窗口；等它做完再让界面线程画图，
@@ -31,14 +30,23 @@ Public Class 主窗口夹具
                               If 天气线程 IsNot Nothing Then 天气线程.Join(30000)
                               启动后大小 = 窗口.Size
                               启动时面板 = Application.StartupPath & Clock.程序.读INI("系统配置", "图片路径", "", Application.StartupPath & "\数据\配置.ini")
-                              就绪.Set()
-                              Application.Run()
                           End Sub)
-        界面线程.IsBackground = True
-        界面线程.SetApartmentState(ApartmentState.STA)
-        界面线程.Start()
-        就绪.WaitOne(60000)
     End Sub
+
+    ''' <summary>在新的 STA 后台线程上做 准备（建窗口等），再运行它的消息循环；准备做完才返回。</summary>
+    Public Shared Function 启动界面线程(准备 As Action) As Thread
+        Dim 就绪 As New ManualResetEvent(False)
+        Dim 线程 As New Thread(Sub()
+                                 准备()
+                                 就绪.Set()
+                                 Application.Run()
+                             End Sub)
+        线程.IsBackground = True
+        线程.SetApartmentState(ApartmentState.STA)
+        线程.Start()
+        就绪.WaitOne(60000)
+        Return 线程
+    End Function
 
     ''' <summary>在界面线程上执行并返回结果。</summary>
     Public Function 在界面(Of T)(做 As Func(Of T)) As T

@@ -19,18 +19,11 @@ Public Class 定时任务夹具
     Public Sub New()
         If Directory.Exists(Application.StartupPath & "/数据") Then Directory.Delete(Application.StartupPath & "/数据", True)
         ZalreVia.程序辅助类.生成配置文件()
-        Dim 就绪 As New ManualResetEvent(False)
-        界面线程 = New Thread(Sub()
-                              窗口 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
+        界面线程 = 启动界面线程(Sub()
+                              窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                               窗口.Show()
-                              CType(主窗口夹具.成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
-                              就绪.Set()
-                              Application.Run()
+                              CType(成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
                           End Sub)
-        界面线程.IsBackground = True
-        界面线程.SetApartmentState(ApartmentState.STA)
-        界面线程.Start()
-        就绪.WaitOne(60000)
     End Sub
 
     Public Function 在界面(Of T)(做 As Func(Of T)) As T
