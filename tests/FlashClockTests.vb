@@ -64,6 +64,11 @@ Public Class FlashClockTests
     End Sub
 
     Private Shared Function 边缘测试(ByVal 窗口 As Flash窗口, ByVal 点 As Point) As Integer
+        ' The X server moves the borderless window asynchronously; wait until it stands where Location says.
+        Dim 限时 = Now.AddSeconds(2)
+        While 窗口.PointToScreen(Point.Empty) <> 窗口.Location AndAlso Now < 限时
+            Application.DoEvents() : Threading.Thread.Sleep(10)
+        End While
         Dim 屏幕点 = 窗口.PointToScreen(点)
         Dim 参数 As Object() = {Message.Create(窗口.Handle, &H84, IntPtr.Zero, New IntPtr((屏幕点.Y << 16) Or 屏幕点.X))}
         GetType(Flash窗口).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(窗口, 参数)
