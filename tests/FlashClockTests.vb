@@ -27,9 +27,22 @@ Public Class FlashClockTests
 
     Private Shared Function 打开() As Flash窗口
         Dim 窗口 As Flash窗口 = 默认窗口()
-        窗口.Show() : Application.DoEvents()
+        窗口.Show() : 等到位(窗口)
         Return 窗口
     End Function
+
+    ''' <summary>
+    ''' The X server places the borderless window asynchronously, and a late report of the old place
+    ''' would set Location back: wait until the window stands where Location says and the reports are in.
+    ''' </summary>
+    Private Shared Sub 等到位(ByVal 窗口 As Flash窗口)
+        Dim 限时 = Now.AddSeconds(2)
+        Application.DoEvents()
+        While 窗口.PointToScreen(Point.Empty) <> 窗口.Location AndAlso Now < 限时
+            Threading.Thread.Sleep(10) : Application.DoEvents()
+        End While
+        Application.DoEvents()
+    End Sub
 
     Private Shared Sub 关闭()
         ' The settings window first: on closing it hands the tray menu back to Flash窗口.
@@ -64,11 +77,7 @@ Public Class FlashClockTests
     End Sub
 
     Private Shared Function 边缘测试(ByVal 窗口 As Flash窗口, ByVal 点 As Point) As Integer
-        ' The X server moves the borderless window asynchronously; wait until it stands where Location says.
-        Dim 限时 = Now.AddSeconds(2)
-        While 窗口.PointToScreen(Point.Empty) <> 窗口.Location AndAlso Now < 限时
-            Application.DoEvents() : Threading.Thread.Sleep(10)
-        End While
+        等到位(窗口)
         Dim 屏幕点 = 窗口.PointToScreen(点)
         Dim 参数 As Object() = {Message.Create(窗口.Handle, &H84, IntPtr.Zero, New IntPtr((屏幕点.Y << 16) Or 屏幕点.X))}
         GetType(Flash窗口).GetMethod("WndProc", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(窗口, 参数)
