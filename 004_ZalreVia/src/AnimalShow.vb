@@ -21,7 +21,7 @@ Namespace DFishShow
 
         Public Sub New(ByVal anm As Global.DFishShow.Animal)
             宠物 = anm
-            帧数 = Math.Max(1, anm.PicNum)
+            帧数 = anm.PicNum
             帧宽 = anm.LImage.Width \ 帧数
             帧高 = anm.LImage.Height
 
@@ -38,9 +38,9 @@ Namespace DFishShow
             TransparencyKey = Color.Magenta
             DoubleBuffered = True
             ContextMenuStrip = 宠物菜单
-            If anm.AnimalIcon IsNot Nothing Then Icon = anm.AnimalIcon
+            Icon = anm.AnimalIcon
             ClientSize = New Size(帧宽, 帧高)
-            Location = New Point(随机数.Next(0, Math.Max(1, 屏幕宽度 - 帧宽)), 随机数.Next(0, Math.Max(1, 屏幕高度 - 帧高)))
+            Location = New Point(随机数.Next(0, 屏幕宽度 - 帧宽), 随机数.Next(0, 屏幕高度 - 帧高))
             向右 = 随机数.Next(2) = 1
             横速 = 随机数.Next(3, 7)
             纵速 = 随机数.Next(-2, 3)

@@ -10,17 +10,8 @@ Namespace Global.DFish.Draw
     ''' </summary>
     Public Class TextShadow
 
-        Private _alpha As Integer = 128
-
         ''' <summary>Opacity of the shadow, 0 (none) to 255.</summary>
-        Public Property Alpha As Integer
-            Get
-                Return _alpha
-            End Get
-            Set(value As Integer)
-                _alpha = Math.Max(0, Math.Min(255, value))
-            End Set
-        End Property
+        Public Property Alpha As Integer = 128
 
         ''' <summary>Draws the shadow of <paramref name="text"/> and then the text itself at <paramref name="point"/>, laid out by <paramref name="format"/>.</summary>
         Public Sub Draw(g As Graphics, text As String, font As Font, brush As Brush, point As PointF, format As StringFormat)
@@ -28,7 +19,7 @@ Namespace Global.DFish.Draw
             Dim spread As Single = offset / 2.0F
             ' Nine faint copies around the offset point: where they overlap, in the middle of the
             ' strokes, the shadow builds up to about Alpha, and its edge fades out.
-            Using shadow As New SolidBrush(Color.FromArgb(Math.Max(1, _alpha \ 4), Color.Black))
+            Using shadow As New SolidBrush(Color.FromArgb(Math.Max(1, Alpha \ 4), Color.Black))
                 For dx As Integer = -1 To 1
                     For dy As Integer = -1 To 1
                         g.DrawString(text, font, shadow, New PointF(point.X + offset + dx * spread, point.Y + offset + dy * spread), format)

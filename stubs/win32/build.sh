@@ -5,4 +5,4 @@ set -e
 out="${1:?usage: build.sh OUTDIR}"
 here="$(cd "$(dirname "$0")" && pwd)"
 mkdir -p "$out"
-gcc -shared -fPIC -O2 -Wall -o "$out/libwin32stub.so" "$here"/*.c -lX11 -lXext -lXss -lgdiplus -lpthread
+gcc -shared -fPIC -O2 -Wall -Wl,-Bsymbolic -o "$out/libwin32stub.so" "$here"/*.c -lX11 -lXext -lXss -lgdiplus -lpthread

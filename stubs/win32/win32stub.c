@@ -1,6 +1,6 @@
 /*
  * Stand-in for the Windows system DLLs that 003_part, 004_ZalreVia and the Clock library call
- * through Declare / DllImport: user32, gdi32, kernel32, shell32, winmm, advapi32 and psapi.
+ * through Declare / DllImport: user32, gdi32, kernel32, shell32, winmm and advapi32.
  * Windows is the host here, so this is a plain stand-in, mapped by the <dllmap> entries of
  * dllmap.config and run under Mono's X11 driver, where a control's Handle is its X11 window id.
  *
@@ -406,9 +406,8 @@ EXPORT BOOL WINAPI WritePrivateProfileStringA(char *lpAppName, char *lpKeyName, 
     return ok;
 }
 
-/* kernel32: ticks, memory */
+/* kernel32: memory */
 
-EXPORT DWORD WINAPI GetTickCount(void) { return tick_count(); }
 EXPORT HANDLE WINAPI GetCurrentProcess(void) { return (HANDLE)-1; }
 /* Trimming the working set acts on the machine's memory: nothing is done. */
 EXPORT BOOL WINAPI SetProcessWorkingSetSize(HANDLE hProcess, intptr_t dwMinimumWorkingSetSize, intptr_t dwMaximumWorkingSetSize)
@@ -416,8 +415,6 @@ EXPORT BOOL WINAPI SetProcessWorkingSetSize(HANDLE hProcess, intptr_t dwMinimumW
     (void)hProcess; (void)dwMinimumWorkingSetSize; (void)dwMaximumWorkingSetSize;
     return 1;
 }
-EXPORT BOOL WINAPI EmptyWorkingSet(HANDLE hProcess) { (void)hProcess; return 1; }
-EXPORT BOOL WINAPI K32EmptyWorkingSet(HANDLE hProcess) { (void)hProcess; return 1; }
 
 /* ------------------------------------------------------------------------------------------ */
 /* X11                                                                                          */
@@ -753,8 +750,6 @@ EXPORT int32_t WINAPI SetWindowLongA(HWND hWnd, int nIndex, int32_t dwNewLong)
     xend(d);
     return old;
 }
-EXPORT int32_t WINAPI GetWindowLong(HWND hWnd, int nIndex) { return GetWindowLongA(hWnd, nIndex); }
-EXPORT int32_t WINAPI SetWindowLong(HWND hWnd, int nIndex, int32_t dwNewLong) { return SetWindowLongA(hWnd, nIndex, dwNewLong); }
 
 EXPORT BOOL WINAPI ReleaseCapture(void) { return 1; }
 
@@ -1367,7 +1362,6 @@ EXPORT BOOL WINAPI PlaySoundA(char *pszSound, HANDLE hmod, DWORD fdwSound)
     }
     return 1;
 }
-EXPORT BOOL WINAPI PlaySound(char *pszSound, HANDLE hmod, DWORD fdwSound) { return PlaySoundA(pszSound, hmod, fdwSound); }
 
 /* ------------------------------------------------------------------------------------------ */
 /* shell32: nothing is opened (a browser or viewer would leave this machine). A file that is    */
@@ -1418,7 +1412,6 @@ EXPORT BOOL WINAPI LookupPrivilegeValueA(char *lpSystemName, char *lpName, LUID 
     vbstr_done(lpName);
     return 1;
 }
-EXPORT BOOL WINAPI LookupPrivilegeValue(char *lpSystemName, char *lpName, LUID *lpLuid) { return LookupPrivilegeValueA(lpSystemName, lpName, lpLuid); }
 
 EXPORT BOOL WINAPI AdjustTokenPrivileges(HANDLE TokenHandle, BOOL DisableAllPrivileges, void *NewState,
                                          DWORD BufferLength, void *PreviousState, DWORD *ReturnLength)

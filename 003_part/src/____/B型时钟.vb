@@ -100,7 +100,6 @@ Namespace 动画时钟
             Dim g As Graphics = e.Graphics
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             Dim 大半径 As Single = Math.Min(ClientSize.Width, ClientSize.Height) / 2.0F - 4
-            If 大半径 < 10 Then Exit Sub
             Dim 中心 As New PointF(ClientSize.Width / 2.0F, ClientSize.Height / 2.0F)
             Dim 现在 As Date = Now
 
