@@ -4,6 +4,19 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all LANG=zh_CN.UTF-8 ALSA_CONFIG_PATH="$PWD/stubs/alsa/asound.conf"
 dotnet build All.slnx -nologo -v q
+# The desktop pet that 锁屏特效 宠物鱼 shows: one Animal\*.anm (a serialized DFishShow.Animal), two placeholder frames.
+csharp -r:out/DFishShow.dll -r:System.Drawing -e '
+  var l = new System.Drawing.Bitmap(120, 40);
+  using (var g = System.Drawing.Graphics.FromImage(l))
+    for (int i = 0; i < 2; i++) {
+      g.FillEllipse(System.Drawing.Brushes.Orange, i * 60 + 4, 10, 40, 20);
+      g.FillPolygon(System.Drawing.Brushes.Orange, new[] { new System.Drawing.Point(i * 60 + 40, 20), new System.Drawing.Point(i * 60 + 56, 10 + 4 * i), new System.Drawing.Point(i * 60 + 56, 30 - 4 * i) });
+    }
+  var r = (System.Drawing.Bitmap)l.Clone();
+  r.RotateFlip(System.Drawing.RotateFlipType.RotateNoneFlipX);
+  System.IO.Directory.CreateDirectory("out/Animal");
+  using (var f = System.IO.File.Create("out/Animal/小丑鱼.anm"))
+    new System.Runtime.Serialization.Formatters.Binary.BinaryFormatter().Serialize(f, new DFishShow.Animal(l, r, null, 2));'
 # The native stand-in for the Windows DLLs, beside every assembly that calls them.
 for d in out out/动画时钟 tests/bin; do bash stubs/win32/build.sh "$d"; done
 # What every Windows machine has and Mono lacks: the HKLM Run key that both programs open.

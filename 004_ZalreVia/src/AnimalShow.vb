@@ -65,6 +65,7 @@ Namespace DFishShow
             If y >= 屏幕高度 - Height Then y = 屏幕高度 - Height : 纵速 = -Math.Abs(纵速)
             If 随机数.Next(40) = 0 Then 纵速 = 随机数.Next(-2, 3)
             Location = New Point(x, y)
+            If 屏幕.屏幕是否已锁() Then BringToFront() ' 锁屏窗口在宠物之后才显示，游在它上面
             Invalidate()
         End Sub
 

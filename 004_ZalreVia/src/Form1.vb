@@ -37,7 +37,8 @@ Partial Public Class 主窗口
 
 
     Private Sub 自动置顶_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自动置顶.Click
-        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 自动置顶.Text & "|", 配置文件路径)
+        窗体层次 = 自动置顶.Text
+        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 窗体层次 & "|", 配置文件路径)
         If 隐藏.Text = "隐藏" Then 是否自动置顶 = True
         If 是否有影无形 = 0 Then
             窗体.鼠标穿透(Handle, False)
@@ -52,7 +53,8 @@ Partial Public Class 主窗口
     End Sub
 
     Private Sub 普通最前_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 普通最前.Click
-        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 普通最前.Text & "|", 配置文件路径)
+        窗体层次 = 普通最前.Text
+        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 窗体层次 & "|", 配置文件路径)
         Me.TopMost = True
         是否自动置顶 = False
         If 是否有影无形 = 0 Then
@@ -68,7 +70,8 @@ Partial Public Class 主窗口
 
     End Sub
     Private Sub 嵌入桌面_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 嵌入桌面.Click
-        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 嵌入桌面.Text & "|", 配置文件路径)
+        窗体层次 = 嵌入桌面.Text
+        程序.写INI("系统配置", "时钟层次", CStr(是否有影无形) & "|" & 窗体层次 & "|", 配置文件路径)
         Me.TopMost = False
         是否自动置顶 = False
         If 是否有影无形 = 0 Then

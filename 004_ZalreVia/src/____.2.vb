@@ -22,6 +22,7 @@ Partial Public Class 主窗口
             ' told by voice and message box, then loading goes on.
             If Not File.Exists(图片路径) Then
                 程序辅助类.创建时钟默认样式图片及方案文件()
+                图片路径 = Application.StartupPath & 读INI("系统配置", "图片路径", "", 配置文件路径)
                 语音朗读("指定的自定义面板图片路径无效。" & vbCrLf & _
                     "    时钟将使用内置面板。 " & vbCrLf & _
                     " 请重新指定自定义面板图片。")

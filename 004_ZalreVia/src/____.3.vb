@@ -130,7 +130,7 @@ Public Class 关于窗口
 
             Case 2 : 系统配置模块.ShellExecute(Handle, "Open", "http://wpa.qq.com/msgrd?v=3&uin=123456789&site=qq&menu=yes", Nothing, Nothing, 5)
 
-            Case 4 : Process.Start("mailto: author@mail.example")
+            Case 4 : 系统配置模块.ShellExecute(Handle, "Open", "mailto: author@mail.example", Nothing, Nothing, 5)
         End Select
     End Sub
 

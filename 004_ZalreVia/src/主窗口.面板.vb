@@ -54,13 +54,13 @@ Partial Public Class 主窗口
 
     ''' <summary>
     ''' 与 主窗口_Load 相同：在兼容内存 DC 上画好整幅钟面，再用 UpdateLayeredWindow
-    ''' 以 m_blong 的透明度更新分层窗口。窗口大小随面板图片和缩放比例变化。
+    ''' 以 m_blong 的透明度更新分层窗口。窗口客户区（无边框窗口即整个窗口）大小随面板图片和缩放比例变化。
     ''' </summary>
     Private Sub 显示石英钟(是否反弹 As Boolean)
         Dim 面板 As Image = 取面板图片()
         Dim 宽 As Integer = CInt(面板.Width * 缩放比例)
         Dim 高 As Integer = CInt(面板.Height * 缩放比例)
-        If Me.Width <> 宽 Or Me.Height <> 高 Then Me.Size = New Size(宽, 高)
+        If ClientSize.Width <> 宽 Or ClientSize.Height <> 高 Then ClientSize = New Size(宽, 高)
         窗体句柄 = Handle
         窗体DC = GetDC(窗体句柄)
         内存DC = CreateCompatibleDC(窗体DC)
@@ -69,7 +69,7 @@ Partial Public Class 主窗口
         画布 = Graphics.FromHdc(内存DC)
         Try
             绘制石英钟(画布, 是否反弹)
-            UpdateLayeredWindow(窗体句柄, 窗体DC, 0, Me.Size, 内存DC, poi, 0, m_blong, 2)
+            UpdateLayeredWindow(窗体句柄, 窗体DC, 0, ClientSize, 内存DC, poi, 0, m_blong, 2)
         Finally
             画布.Dispose()
             ReleaseDC(窗体句柄, 窗体DC)

@@ -835,6 +835,7 @@ static void *hotkey_loop(void *arg)
             XEvent ev;
             XNextEvent(hk_dpy, &ev);
             if (ev.type != KeyPress) continue;
+            XUngrabKeyboard(hk_dpy, ev.xkey.time);   /* end the grab the press began: the keys' releases reach the focused window */
             unsigned int state = ev.xkey.state & (ShiftMask | ControlMask | Mod1Mask | Mod4Mask);
             for (hotkey *k = hotkeys; k; k = k->next)
                 if (k->keycode == (int)ev.xkey.keycode && k->xmods == state)
