@@ -190,6 +190,21 @@ Public Class MainWindowTests
             Assert.Equal(New Size(图.Width, 图.Height), 夹.启动后大小)
         End Using
         Assert.Equal("隐藏", 夹.在界面(Function() 菜单项("隐藏").Text))
+
+        ' 所选方案的图片不见了：换回内置样式（先弹提示），钟面照样画得出。
+        写("图片路径", "\界面\32位Png格式\已删除.png")
+        窗口.BeginInvoke(New Action(Sub() 窗口.加载软件设置()))
+        Dim 提示 As Form = Nothing
+        For 次 As Integer = 1 To 100
+            提示 = 打开的窗体("MessageBoxForm")
+            If 提示 IsNot Nothing Then Exit For
+            Thread.Sleep(100)
+        Next
+        夹.在界面(Sub() 提示.Close())
+        Assert.Equal("\界面\32位Png格式\水晶球_蓝.png", 读("图片路径"))
+        夹.在界面(Sub()
+                      Using 图 As New Bitmap(200, 200), g As Graphics = Graphics.FromImage(图) : 窗口.绘制石英钟(g, False) : End Using
+                  End Sub)
     End Sub
 
     ''' <summary>在 400×400 的面板上画线形指针（时红、分绿、秒蓝），取样各针上的点。</summary>
@@ -246,6 +261,11 @@ Public Class MainWindowTests
     <Fact>
     Public Sub 隐藏与显示_写入是否可视_下次加载照此()
         Dim 隐藏 As ToolStripItem = 菜单项("隐藏")
+        Dim 菜单 As ContextMenuStrip = CType(成员(窗口, "菜单"), ContextMenuStrip)
+        夹.在界面(Sub() 菜单.Show(窗口, New Point(20, 20)))
+        Thread.Sleep(2500) ' 秒表走过两拍，菜单仍开着
+        Assert.True(夹.在界面(Function() 菜单.Visible))
+        夹.在界面(Sub() 菜单.Close())
         夹.在界面(Sub() 隐藏.PerformClick())
         Assert.Equal("0", 读("是否可视"))
         Assert.False(夹.在界面(Function() 窗口.Visible))
@@ -277,9 +297,9 @@ Public Class MainWindowTests
         Assert.Equal("不透明", 读("透明度"))
 
         夹.在界面(Sub() 菜单项("有影无形").PerformClick())
-        Assert.Equal("1", Split(读("时钟层次"), "|")(0))
+        Assert.Equal("1|嵌入桌面|", 读("时钟层次"))
         夹.在界面(Sub() 菜单项("有影无形").PerformClick())
-        Assert.Equal("0", Split(读("时钟层次"), "|")(0))
+        Assert.Equal("0|嵌入桌面|", 读("时钟层次"))
         夹.在界面(Sub() 菜单项("自动置顶").PerformClick())
         Assert.Equal("0|自动置顶|", 读("时钟层次"))
     End Sub
@@ -336,6 +356,7 @@ Public Class MainWindowTests
         Next
         Dim 窗 As Form = 打开的窗体("关于窗口")
         Assert.NotNull(窗)
+        夹.在界面(Sub() 调用(窗, "标签_Click", 成员(窗, "Label5"), EventArgs.Empty)) ' E-mail 交给外壳，程序照常
         Assert.Null(窗口.ContextMenuStrip)
         夹.在界面(Sub() 窗.Close())
         Assert.False(CBool(全局("关于窗口是否打开").GetValue(Nothing)))
@@ -476,6 +497,62 @@ Public Class MainWindowTests
                       调用(窗口, "通知栏提示_MouseClick", 托盘, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
                   End Sub)
         Assert.False(抖动.Enabled)
+    End Sub
+
+#End Region
+
+#Region "锁屏热键"
+
+    Private Declare Function XOpenDisplay Lib "libX11.so.6" (名称 As IntPtr) As IntPtr
+    Private Declare Function XCloseDisplay Lib "libX11.so.6" (显示 As IntPtr) As Integer
+    Private Declare Function XStringToKeysym Lib "libX11.so.6" (名称 As String) As IntPtr
+    Private Declare Function XKeysymToKeycode Lib "libX11.so.6" (显示 As IntPtr, 键 As IntPtr) As Byte
+    Private Declare Function XFlush Lib "libX11.so.6" (显示 As IntPtr) As Integer
+    Private Declare Function XTestFakeKeyEvent Lib "libXtst.so.6" (显示 As IntPtr, 键码 As UInteger, 按下 As Boolean, 延迟 As IntPtr) As Integer
+
+    ''' <summary>像键盘一样依次按下各键，再按同样的次序松开（先松 Ctrl 时热键的键还按着）。</summary>
+    Private Shared Sub 按键(显示 As IntPtr, ParamArray 键名() As String)
+        For Each 按下 As Boolean In {True, False}
+            For Each 名 As String In 键名
+                XTestFakeKeyEvent(显示, XKeysymToKeycode(显示, XStringToKeysym(名)), 按下, IntPtr.Zero)
+                XFlush(显示)
+                Thread.Sleep(30)
+            Next
+        Next
+        Thread.Sleep(300)
+    End Sub
+
+    ''' <summary>按锁屏热键锁屏（锁着时再按一次也无妨）；密码错了不解锁，对了才解锁。</summary>
+    <Fact>
+    Public Sub 锁屏热键_锁屏后再按一次_密码错了不解锁_对了解锁()
+        写("锁屏热键", "3|76|Ctrl + Alt + L|")
+        写("锁屏设置", "请输入密码|" & Clock.密法.加密("8866", 888) & "||0|3|50|10|")
+        夹.在界面(Sub() 窗口.注册热键())
+        Dim 显示 As IntPtr = XOpenDisplay(IntPtr.Zero)
+        Try
+            For 次 As Integer = 1 To 2
+                按键(显示, "Control_L", "Alt_L", "l")
+                For 等 As Integer = 1 To 50
+                    If Clock.屏幕.屏幕是否已锁() Then Exit For
+                    Thread.Sleep(100)
+                Next
+                Assert.True(Clock.屏幕.屏幕是否已锁())
+            Next
+            Dim 锁屏 As Form = 打开的窗体("锁屏窗口")
+            按键(显示, "1") : 按键(显示, "2") : 按键(显示, "Return")
+            Assert.Equal("密码错误，请重新输入", 夹.在界面(Function() CType(成员(锁屏, "说明"), Label).Text))
+            Assert.True(Clock.屏幕.屏幕是否已锁())
+            按键(显示, "8") : 按键(显示, "8") : 按键(显示, "6") : 按键(显示, "6") : 按键(显示, "Return")
+            Assert.False(Clock.屏幕.屏幕是否已锁())
+        Finally
+            If Clock.屏幕.屏幕是否已锁() Then 夹.在界面(Sub()
+                                                        CType(成员(打开的窗体("锁屏窗口"), "密码框"), TextBox).Text = "8866"
+                                                        调用(打开的窗体("锁屏窗口"), "密码框_KeyDown", Nothing, New KeyEventArgs(Keys.Enter))
+                                                    End Sub)
+            XCloseDisplay(显示)
+            写("锁屏热键", "0|0|无|")
+            夹.在界面(Sub() 窗口.注册热键())
+        End Try
     End Sub
 
 #End Region

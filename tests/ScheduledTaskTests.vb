@@ -253,10 +253,11 @@ Public Class ScheduledTaskTests
                               End Function))
     End Sub
 
-    ''' <summary>锁屏类型“全部”：放出宠物鱼、飘泡泡；密码错不解锁，对了才解锁。</summary>
+    ''' <summary>锁屏类型“全部”：放出宠物鱼（游在锁屏窗口上面）、飘泡泡；密码错不解锁，对了才解锁。</summary>
     <Fact>
     Public Sub 锁屏_宠物鱼和泡泡_密码错了不解锁()
         Dim 鱼图 As New Bitmap(60, 20)
+        Using g As Graphics = Graphics.FromImage(鱼图) : g.Clear(Color.Orange) : End Using
         夹.在界面(Sub()
                       CType(成员(窗口, "anm文件列表"), ArrayList).Add(New DFishShow.Animal(鱼图, 鱼图, Nothing, 2))
                       CType(全局("anm文件名列表").GetValue(Nothing), ArrayList).Add("小丑鱼")
@@ -268,6 +269,17 @@ Public Class ScheduledTaskTests
             Assert.Equal(5, CType(成员(锁屏, "泡泡"), RectangleF()).Length)
             Dim 鱼 As Form = 打开的窗体("AnimalShow")
             Assert.Equal("关闭小丑鱼", 夹.在界面(Function() CType(成员(鱼, "关闭菜单"), ToolStripItem).Text))
+            ' 鱼游在锁屏窗口上面：屏幕上鱼身中央是鱼的颜色
+            Dim 见到鱼 As Boolean
+            For 次 As Integer = 1 To 30
+                Dim 中心 As Point = 夹.在界面(Function() New Point(鱼.Left + 鱼.Width \ 2, 鱼.Top + 鱼.Height \ 2))
+                Using 点 As Bitmap = CType(Clock.屏幕.截图(1, 1, 中心.X, 中心.Y), Bitmap)
+                    见到鱼 = 点.GetPixel(0, 0).ToArgb = Color.Orange.ToArgb
+                End Using
+                If 见到鱼 Then Exit For
+                Thread.Sleep(100)
+            Next
+            Assert.True(见到鱼)
 
             Dim 输入 = Sub(密码 As String) 夹.在界面(Sub()
                                                       CType(成员(锁屏, "密码框"), TextBox).Text = 密码
