@@ -99,14 +99,8 @@ Public Class CalendarWindowTests
     ''' <summary>
     ''' 等开这个窗口的调用返回。模态循环在窗口隐藏后的下一条窗口消息才退出，夹具的心跳计时器给它这条消息；
     ''' 不等它退出就开下一个窗口，下一个会套在它的循环里，它就再也退不出。
-    ''' Mono 下，套在另一个模态窗口里的模态窗口在 FormClosed 中 Dispose 自己后，循环只等 WM_QUIT，
-    ''' 而 Mono 把这条消息发给已销毁的窗口就丢了；这时照 Windows 的样子结束它的循环。
     ''' </summary>
     Private Sub 等关(窗 As Form)
-        For 次 As Integer = 1 To 25
-            If 已返回(窗).WaitOne(20) Then Return
-        Next
-        界面(Sub() 主窗口夹具.结束一层循环(夹.桥))
         等到(Function() 已返回(窗).WaitOne(0))
     End Sub
 
@@ -233,15 +227,17 @@ Public Class CalendarWindowTests
         界面(Sub() CType(成员(历, "年历切换按钮"), Button).PerformClick())
         Assert.Equal("月 历", 字("年历切换按钮"))
         Assert.False(界面(Function() CType(成员(历, "下一月按钮"), Control).Enabled))
-        Assert.Equal("7", 界面(Function() CType(成员(历, "dateArray_1"), String(,))(2, 1)))
+        Assert.Equal("6", 界面(Function() CType(成员(历, "dateArray_1"), String(,))(1, 1)))
         界面(Sub()
                调用(历, "Panel2_MouseMove", Nothing, 鼠标(70, 90))      ' 先移到一月，提示只在换月时更新
-               调用(历, "Panel2_MouseMove", Nothing, 鼠标(2 * 140 + 70, 30 + 120 + 60))
+               调用(历, "Panel2_MouseMove", Nothing, 鼠标(140 + 70, 30 + 120 + 60))
            End Sub)
         Assert.StartsWith("左键双击该月查看该月详细信息", 提示("Panel2"))
-        界面(Sub() 调用(历, "Panel2_MouseDoubleClick", Nothing, 鼠标(2 * 140 + 70, 30 + 120 + 60)))
+        界面(Sub() 调用(历, "Panel2_MouseDoubleClick", Nothing, 鼠标(140 + 70, 30 + 120 + 60)))
         Assert.Equal("年 历", 字("年历切换按钮"))
-        Assert.Equal("2024/7", 字("年") & "/" & 字("月"))
+        Assert.Equal("2024/6", 字("年") & "/" & 字("月"))
+        ' 年历画完十二月后是 31 天，6 月只有 30 天：月历仍要重画，6 月 30 日（星期日）落在第六行第一格
+        Assert.Equal("2024/6/30", 界面(Function() CType(成员(历, "dateArray"), String(,))(0, 5)))
         Assert.True(界面(Function() CType(成员(历, "下一月按钮"), Control).Enabled))
     End Sub
 
@@ -318,6 +314,16 @@ Public Class CalendarWindowTests
         界面(Sub() CType(成员(历, "年历切换按钮"), Button).PerformClick())
         镜 = 模态("放大镜窗口", Sub() 调用(历, "放大镜标签_MouseDown", Nothing, 鼠标(5, 5)))
         Assert.Equal(1, Clock.放大镜窗口.counForm)
+        Dim 倍数 = Function() 界面(Function() CType(成员(历, "mConfiguration"), Clock.放大镜).放大倍数)
+        Dim 滚 = Sub(次数 As Integer, 格数 As Integer) 界面(Sub()
+                                                        For 次 As Integer = 1 To 次数
+                                                            调用(镜, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 格数 * 120))
+                                                        Next
+                                                    End Sub)
+        滚(1, 1) : Assert.Equal(3, 倍数())
+        滚(5, -1) : Assert.Equal(1, 倍数())              ' 不小于 1
+        滚(200, 1) : Assert.Equal(160, 倍数())            ' 镜片 240×160，取样区不小于一个像素
+        滚(158, -1)
         关(镜)
     End Sub
 

@@ -30,7 +30,6 @@ Public Class 万年历设置窗口
     Private Sub 万年历设置窗口_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         GC.Collect()
         Me.BackgroundImage = Nothing
-        Me.Dispose()
 
     End Sub
 
@@ -184,6 +183,7 @@ Public Class 万年历设置窗口
 
     Private Sub 添加按钮_Click(sender As Object, e As EventArgs) Handles 添加按钮.Click
         添加节日窗口.ShowDialog()
+        添加节日窗口.Dispose()          '模态循环退出后再释放，窗口在 FormClosed 里释放自己时 Mono 的模态循环就结束不了
     End Sub
 
     Private Sub 删除按钮_Click(sender As Object, e As EventArgs) Handles 删除按钮.Click

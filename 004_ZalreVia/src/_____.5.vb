@@ -118,6 +118,7 @@ Partial Public Class 万年历窗口
     End Sub
     Private Sub 设置按钮_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 设置按钮.Click
         万年历设置窗口.ShowDialog()
+        万年历设置窗口.Dispose()
     End Sub
 
     Private Sub 节日标签_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 节日标签.Click

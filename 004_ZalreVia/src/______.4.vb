@@ -56,7 +56,6 @@ Public Class 添加节日窗口
 
         System.GC.Collect()
         Me.BackgroundImage = Nothing
-        Me.Dispose()
     End Sub
 
     '窗口加载

@@ -55,12 +55,14 @@ Partial Public Class 万年历窗口
 
 
             信息 = ""
+            当月天数 = 获取当月天数(年份, 月份)
             If 当月天数 > 0 Then
                 '循环取出当月每天的农历信息
                 For i As Integer = 1 To 当月天数
                     日期信息 = 获取日期信息(年份, 月份, i)
                     ' If any day returns no information, the rebuild stops before yueLiHTML and
-                    ' the repaint.
+                    ' the repaint. 当月天数 is taken for 年份/月份 above, since the year view's paint
+                    ' leaves December's count in it and the 31st of a 30-day month returns none.
                     If 日期信息 <> "" Then
                         信息 = 信息 & 获取日期信息(年份, 月份, i)
                     Else

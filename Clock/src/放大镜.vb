@@ -8,7 +8,7 @@ Namespace Clock
     End Class
 
     ''' <summary>
-    ''' 跟着鼠标走的放大镜窗口：显示指针周围的屏幕放大后的样子，单击或按 Esc 关闭。
+    ''' 跟着鼠标走的放大镜窗口：显示指针周围的屏幕放大后的样子，滚轮改放大倍数，单击或按 Esc 关闭。
     ''' counForm 为当前打开的放大镜窗口个数。
     ''' </summary>
     Public Class 放大镜窗口
@@ -59,6 +59,13 @@ Namespace Clock
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             MyBase.OnKeyDown(e)
             If e.KeyCode = Keys.Escape Then Close()
+        End Sub
+
+        ' 滚轮向上放大、向下缩小；取样区域至少要一个像素，所以倍数在 1 和镜片短边的像素数之间
+        Protected Overrides Sub OnMouseWheel(ByVal e As MouseEventArgs)
+            MyBase.OnMouseWheel(e)
+            配置.放大倍数 = Math.Max(1, Math.Min(配置.放大倍数 + Math.Sign(e.Delta), Math.Min(ClientSize.Width, ClientSize.Height)))
+            刷新_Tick(Nothing, EventArgs.Empty)
         End Sub
 
         ' 取指针周围（窗口大小 / 放大倍数）的屏幕区域，不越出屏幕
