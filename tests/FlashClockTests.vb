@@ -27,7 +27,8 @@ Public Class FlashClockTests
 
     Private Shared Function 打开() As Flash窗口
         Dim 窗口 As Flash窗口 = 默认窗口()
-        窗口.Show() : 等到位(窗口)
+        ' The stand-in places a window that Load moved while hidden within 20 ms of its showing.
+        窗口.Show() : Threading.Thread.Sleep(100) : 等到位(窗口)
         Return 窗口
     End Function
 
@@ -84,17 +85,29 @@ Public Class FlashClockTests
         Return CType(参数(0), Message).Result.ToInt32
     End Function
 
+    ''' <summary>A real drag (X events from xdotool): the left button goes down on the border, outside the edge band, and up 移动 further.</summary>
+    Private Shared Sub 拖动(ByVal 窗口 As Flash窗口, ByVal 移动 As Size)
+        等到位(窗口)
+        Dim 起 = 窗口.PointToScreen(New Point(8, 8)), 止 = 起 + 移动
+        Using 鼠标 = Process.Start("xdotool", $"mousemove {起.X} {起.Y} mousedown 1 sleep 0.5 mousemove {止.X} {止.Y} sleep 0.5 mouseup 1")
+            While Not 鼠标.HasExited : Threading.Thread.Sleep(10) : Application.DoEvents() : End While
+        End Using
+        等到位(窗口)
+    End Sub
+
     <Fact>
-    Public Sub 拖边改大小时保存位置与大小并在下次加载恢复()
+    Public Sub 拖动或拖边后保存位置与大小并在下次加载恢复()
         Dim 窗口 = 打开()
         窗口.Size = New Size(300, 150) : 窗口.Location = New Point(40, 60) : Application.DoEvents()
         Assert.Equal(&HA, 边缘测试(窗口, New Point(2, 70)))      ' left edge
         Assert.Equal(&H11, 边缘测试(窗口, New Point(298, 148)))  ' bottom-right corner
         Assert.Equal("300|150|", 读("窗口大小"))
         Assert.Equal("40|60|", 读("窗口位置"))
+        拖动(窗口, New Size(100, 50))
+        Assert.Equal("140|110|", 读("窗口位置"))
         窗口 = 重新打开()
         Assert.Equal(New Size(300, 150), 窗口.Size)
-        Assert.Equal(New Point(40, 60), 窗口.Location)
+        Assert.Equal(New Point(140, 110), 窗口.Location)
     End Sub
 
     <Fact>
@@ -102,10 +115,10 @@ Public Class FlashClockTests
         Dim 窗口 = 打开()
         窗口.Size = New Size(50, 40)
         Assert.Equal(New Size(100, 100), 窗口.Size)
-        窗口.Location = New Point(-30, 5) : Application.DoEvents()
+        窗口.Location = New Point(-30, 屏幕高度 - 50) : Application.DoEvents()
         边缘测试(窗口, New Point(50, 50))
-        Assert.Equal("0|5|", 读("窗口位置"))
-        Assert.Equal(New Point(0, 5), 窗口.Location)
+        Assert.Equal("0|" & 屏幕高度 - 100 & "|", 读("窗口位置"))
+        Assert.Equal(New Point(0, 屏幕高度 - 100), 窗口.Location)
     End Sub
 
     ' ---- the menu
@@ -124,13 +137,22 @@ Public Class FlashClockTests
         Assert.Equal("1", 读("是否可视"))
     End Sub
 
+    ''' <summary>Whether a 500 ms timer keeps raising the clock: the library's (窗体.自动置顶) or Flash窗口's own (窗体自动置顶).</summary>
+    Private Shared Function 反复置顶() As Boolean
+        Dim 开着 = Function(类 As Type, 名 As String) CType(类.GetProperty(名, BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing), Timer).Enabled
+        Return 开着(GetType(Flash窗口), "自动置顶时钟") Or 开着(GetType(Global.Clock.窗体), "置顶时钟")
+    End Function
+
     <Fact>
     Public Sub 时钟层次三选一并保存()
         Dim 窗口 = 打开()
         窗口.自动置顶.PerformClick()
         Assert.Equal("0|自动置顶|", 读("时钟层次"))
         Assert.True(窗口.自动置顶.Checked And Not 窗口.普通最前.Checked)
+        窗口 = 重新打开()
+        Assert.True(窗口.自动置顶.Checked And 反复置顶())
         窗口.嵌入桌面.PerformClick()
+        Assert.False(反复置顶())
         Assert.False(窗口.TopMost)
         Assert.Equal("0|嵌入桌面|", 读("时钟层次"))
         窗口.普通最前.PerformClick()
@@ -237,6 +259,16 @@ Public Class FlashClockTests
                                                                        IO.File.ReadAllText("/proc/" & id & "/cmdline").Contains(程序)).ToList
     End Function
 
+    Private Shared Function 新启动的(ByVal 程序 As String, ByVal 之前 As List(Of Integer)) As List(Of Integer)
+        Dim 新进程 As New List(Of Integer)
+        For i = 1 To 50
+            新进程 = 运行中(程序).Except(之前).ToList
+            If 新进程.Count > 0 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Return 新进程
+    End Function
+
     <Theory>
     <InlineData("计算器", "计算器ToolStripMenuItem")>
     <InlineData("手写板", "手写板ToolStripMenuItem")>
@@ -247,13 +279,37 @@ Public Class FlashClockTests
         IO.File.Copy(IO.Path.Combine(Application.StartupPath, "..", "..", "out", "动画时钟", "实用工具", 工具名 & ".exe"), 工具, True)
         Dim 之前 = 运行中(工具名 & ".exe")
         打开().辅助工具.DropDownItems(菜单项).PerformClick()
-        Dim 新进程 As New List(Of Integer)
-        For i = 1 To 50
-            新进程 = 运行中(工具名 & ".exe").Except(之前).ToList
-            If 新进程.Count > 0 Then Exit For
-            Threading.Thread.Sleep(100)
-        Next
+        Dim 新进程 = 新启动的(工具名 & ".exe", 之前)
         Assert.Single(新进程)
         Process.GetProcessById(新进程(0)).Kill()
+    End Sub
+
+    ''' <summary>The main program is looked for in the folder above (here tests\); a small tool stands in for it.</summary>
+    <Fact>
+    Public Sub 显示石英钟启动上一级文件夹的主程序并关闭_缺少时提示()
+        Dim 窗口 = 打开()
+        Dim 提示 As String = Nothing
+        Dim 应答 As New Timer With {.Interval = 200}
+        AddHandler 应答.Tick, Sub()
+                                Dim 对话框 = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
+                                If 对话框 Is Nothing Then Exit Sub
+                                应答.Stop() : 提示 = 对话框.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(对话框) : 对话框.Close()
+                            End Sub
+        应答.Start()
+        窗口.显示石英钟.PerformClick()
+        Assert.Equal("缺少石英钟程序文件！", 提示)
+        Assert.True(窗口.Visible)
+        Dim 主程序 = IO.Path.Combine(IO.Path.GetDirectoryName(Application.StartupPath), "京鼎石英钟.exe")
+        IO.File.Copy(IO.Path.Combine(Application.StartupPath, "..", "..", "out", "动画时钟", "实用工具", "计算器.exe"), 主程序, True)
+        Try
+            Dim 之前 = 运行中("京鼎石英钟.exe")
+            窗口.显示石英钟.PerformClick()
+            Assert.True(窗口.IsDisposed)
+            Dim 新进程 = 新启动的("京鼎石英钟.exe", 之前)
+            Assert.Single(新进程)
+            Process.GetProcessById(新进程(0)).Kill()
+        Finally
+            IO.File.Delete(主程序)
+        End Try
     End Sub
 End Class

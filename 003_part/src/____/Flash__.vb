@@ -58,7 +58,7 @@ Public Class Flash窗口
                 If X < 0 Then X = 0
                 If Y < 0 Then Y = 0
                 If X > 屏幕宽度 - Width Then X = 屏幕宽度 - Width
-                If Y > 屏幕宽度 - Height Then Y = 屏幕宽度 - Height
+                If Y > 屏幕高度 - Height Then Y = 屏幕高度 - Height
                 写INI("系统配置", "窗口位置", X & "|" & Y & "|", 配置文件路径)
                 程序辅助类.设置动画窗口位置()
             Case Else
@@ -115,16 +115,16 @@ Public Class Flash窗口
         sparr = Split(时钟层次, "|")(1)
         If sparr = "自动置顶" Then
             If 读INI("系统配置", "是否可视", "", 配置文件路径) = 1 Then
-                窗体自动置顶(Me.Handle, 1)
+                窗体.自动置顶(Me.Handle, 1)
             End If
         ElseIf sparr = "普通最前" Then
             Me.TopMost = 1
-            窗体自动置顶(Me.Handle, 0)
+            窗体.自动置顶(Me.Handle, 0)
         ElseIf sparr = "嵌入桌面" Then
             Me.TopMost = 0
-            窗体自动置顶(Me.Handle, 0)
+            窗体.自动置顶(Me.Handle, 0)
         End If
-        ' 窗口位置 is stored as "X|Y|", as written by WndProc.
+        ' 窗口位置 is stored as "X|Y|", as written by WndProc and by Move.
         Dim 窗口位置 As String = 读INI("系统配置", "窗口位置", "", 配置文件路径)
         氢 = Split(窗口位置, "|")(0)
         汞 = Split(窗口位置, "|")(1)
@@ -190,6 +190,11 @@ Public Class Flash窗口
                 整点 = 报时整点.Hour
             End If
         End If
+    End Sub
+
+    ''' <summary>Mono's X11 driver sends no WM_NCHITTEST: the place where the form is dropped is saved here.</summary>
+    Private Sub Flash窗口_Move(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Move
+        If Visible Then 写INI("系统配置", "窗口位置", Location.X & "|" & Location.Y & "|", 配置文件路径)
     End Sub
 
     Private Sub Flash窗口_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
@@ -416,9 +421,9 @@ Public Class Flash窗口
     Private Sub 显示石英钟_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 显示石英钟.Click
         ' The helper program is looked for in the parent of the startup folder. For example,
         ' "C:\A\B" becomes "C:\A". Once it is launched, this window closes.
-        Dim AppPath As String = Application.StartupPath.Substring(0, Application.StartupPath.LastIndexOf("\"))
-        If IO.File.Exists(AppPath & "\京鼎石英钟.exe") Then
-            Process.Start(AppPath & "\京鼎石英钟.exe")
+        Dim AppPath As String = IO.Path.GetDirectoryName(Application.StartupPath)
+        If IO.File.Exists(IO.Path.Combine(AppPath, "京鼎石英钟.exe")) Then
+            Process.Start(IO.Path.Combine(AppPath, "京鼎石英钟.exe"))
             Me.Close()
         Else
             MsgBox("缺少石英钟程序文件！", MsgBoxStyle.Critical)
