@@ -81,7 +81,7 @@ Public Class NetworkTests
         Return 文件
     End Function
 
-    ''' <summary>按下 校时按钮（只按一次：“校 正”状态下再按会改本机时钟），等取时间的线程做完。</summary>
+    ''' <summary>在“获取服务器时间”状态下按下 校时按钮，等取时间的线程做完。</summary>
     Private Shared Function 取服务器时间(窗口 As Form, 时区 As String) As String
         Dim 时区框 As ComboBox = CType(控件(窗口, "时区框"), ComboBox)
         时区框.SelectedIndex = 时区框.FindString(时区)
@@ -89,6 +89,22 @@ Public Class NetworkTests
         CType(控件(窗口, "校时按钮"), Button).PerformClick()
         Assert.True(CType(窗口.GetType().GetField("校时线程", 全部).GetValue(窗口), Thread).Join(20000))
         Return 控件(窗口, "文本框1").Text
+    End Function
+
+    ''' <summary>在本线程上按下按钮，关掉它弹出的 MsgBox，返回其中的文字。</summary>
+    Private Shared Function 按下取消息(窗口 As Form, 按钮 As String) As String
+        Dim 消息 As String = Nothing
+        Using 计时 As New System.Windows.Forms.Timer With {.Interval = 100}
+            AddHandler 计时.Tick, Sub()
+                                    Dim 框 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+                                    If 框 Is Nothing Then Return
+                                    消息 = CStr(框.GetType().GetField("msgbox_text", 全部).GetValue(框))
+                                    框.Close()
+                                End Sub
+            计时.Start()
+            CType(控件(窗口, 按钮), Button).PerformClick()
+        End Using
+        Return 消息
     End Function
 
 #End Region
@@ -154,7 +170,7 @@ Public Class NetworkTests
     End Sub
 
     <Fact>
-    Public Sub 校时_从Daytime替身取得时间_按所选时区偏移()
+    Public Sub 校时_从Daytime替身取得时间_按所选时区偏移_校正与手工校时()
         写("校时服务器", "127.0.0.1")
         Dim 服务器 As Process = 启动服务器("daytime 13")
         Try
@@ -168,6 +184,11 @@ Public Class NetworkTests
                               Assert.InRange((服务器时间 - 应为).TotalSeconds, -3, 5)
                               Assert.Equal("校 正", 控件(窗口, "校时按钮").Text)
                           Next
+                          ' 设置本机时钟经 SetLocalTime 到 Windows 的替身为止，本机时钟不变
+                          Assert.Equal("本机时间已被校正。", 按下取消息(窗口, "校时按钮"))
+                          Assert.Equal("获取服务器时间", 控件(窗口, "校时按钮").Text)
+                          Assert.Equal("本机时间已被校正为指定时间。", 按下取消息(窗口, "手工校时按钮"))
+                          Assert.True(窗口.Visible)
                       Finally
                           窗口.Close()
                       End Try

@@ -150,7 +150,7 @@ Public Class ScheduledTaskTests
 
 #Region "触发条件（项目倒计时）"
 
-    ''' <summary>此日/每天/每周/每月/每年：此刻到点的执行且只执行一次；未到点（晚一分钟或明天）的不执行。</summary>
+    ''' <summary>此日/每天/每周/每月/每年：此刻到点的执行且只执行一次，日期一变（Timer1 见号数不同）到点再执行；未到点（晚一分钟或明天）的不执行。</summary>
     <Theory>
     <InlineData(0)>
     <InlineData(1)>
@@ -168,6 +168,12 @@ Public Class ScheduledTaskTests
         Directory.Delete(到, True)
         走一拍()
         Assert.Empty(截图文件(到))
+        夹.在界面(Sub()
+                      GetType(ZalreVia.主窗口).GetField("今天号数", 定时任务夹具.全部).SetValue(窗口, Now.AddDays(-1))
+                      调用(窗口, "Timer1_Tick", Nothing, EventArgs.Empty)
+                  End Sub)
+        Assert.Single(截图文件(到))
+        Assert.Empty(截图文件(不到))
     End Sub
 
     <Fact>
@@ -378,10 +384,10 @@ Public Class ScheduledTaskTests
 
     <Fact>
     Public Sub 定时任务窗口_列出任务_删除所选_清空_整点报时开关()
-        Dim 第二行 As String = 行(此刻条件(2, Now.AddDays(1), "3"), "3┃0┃")
-        存任务(行(此刻条件(0, Now.AddDays(1)), "11┃┃"), 第二行)
+        Dim 第一行 As String = 行(此刻条件(0, Now.AddDays(1)), "11┃┃"), 第二行 As String = 行(此刻条件(2, Now.AddDays(1), "3"), "3┃0┃")
+        存任务(第一行, 第二行, 行(此刻条件(0, Now.AddDays(2)), "11┃┃"))
         Dim 定时 As Form = 打开定时任务窗口()
-        Assert.Equal({"条件0/备注", "条件2/备注"}, 表格文字(定时))
+        Assert.Equal({"条件0/备注", "条件2/备注", "条件0/备注"}, 表格文字(定时))
         Assert.Null(窗口.ContextMenuStrip)
 
         Dim 开关 As CheckBox = CType(成员(定时, "复选框1"), CheckBox)
@@ -389,16 +395,17 @@ Public Class ScheduledTaskTests
         夹.在界面(Sub() 调用(开关, "OnClick", EventArgs.Empty))
         Assert.Equal("0", Clock.程序.读INI("系统配置", "整点提醒", "", Application.StartupPath & "/数据/配置.ini"))
 
-        夹.在界面(Sub()
-                      Dim 项 As ListViewItem = CType(成员(定时, "任务表格框"), ListView).Items(0)
-                      项.Focused = True
-                      项.Selected = True
+        夹.在界面(Sub() ' 先后选两行（文字相同）：只有后选的一行选中、被删除
+                      For Each 项 As ListViewItem In {0, 2}.Select(Function(i) CType(成员(定时, "任务表格框"), ListView).Items(i))
+                          项.Focused = True
+                          项.Selected = True
+                      Next
                   End Sub)
         稍后(Sub() CType(成员(定时, "删除任务按钮"), Button).PerformClick())
         回答(DialogResult.Yes)
-        Assert.True(等到(Function() 表格文字(定时).Length = 1))
-        Assert.Equal(第二行 & vbCrLf, File.ReadAllText(定时文件, GB))
-        Assert.Equal({第二行, ""}, 窗口.项目全称)
+        Assert.True(等到(Function() 表格文字(定时).Length = 2))
+        Assert.Equal(第一行 & vbCrLf & 第二行 & vbCrLf, File.ReadAllText(定时文件, GB))
+        Assert.Equal({第一行, 第二行, ""}, 窗口.项目全称)
 
         稍后(Sub() CType(成员(定时, "清空任务按钮"), Button).PerformClick())
         回答(DialogResult.Yes)

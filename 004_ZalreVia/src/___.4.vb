@@ -83,6 +83,7 @@ Partial Public Class 主窗口
                 End If
 
                 今天号数 = 号数
+                Array.Clear(项目序号, 0, 项目序号.Length) ' 新的一天：每天/每周/每月/每年的任务再执行
             End If
 
             抖动 = 抖动 + 1

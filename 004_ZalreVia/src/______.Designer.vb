@@ -68,6 +68,7 @@ Partial Class 定时任务窗口
         Me.任务表格框.ForeColor = System.Drawing.Color.Blue
         Me.任务表格框.GridLines = True
         Me.任务表格框.Location = New System.Drawing.Point(15, 38)
+        Me.任务表格框.MultiSelect = False
         Me.任务表格框.Name = "任务表格框"
         Me.任务表格框.Size = New System.Drawing.Size(408, 218)
         Me.任务表格框.TabIndex = 0

@@ -1447,3 +1447,6 @@ EXPORT BOOL WINAPI GetLastInputInfo(LASTINPUTINFO *plii)
     plii->dwTime = tick_count() - (DWORD)idle;
     return 1;
 }
+
+/* kernel32: setting the clock (VB's Today / TimeOfDay) would change this machine's: nothing is done. */
+EXPORT BOOL WINAPI SetLocalTime(const void *lpSystemTime) { (void)lpSystemTime; return 1; }
