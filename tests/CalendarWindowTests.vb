@@ -314,16 +314,18 @@ Public Class CalendarWindowTests
         界面(Sub() CType(成员(历, "年历切换按钮"), Button).PerformClick())
         镜 = 模态("放大镜窗口", Sub() 调用(历, "放大镜标签_MouseDown", Nothing, 鼠标(5, 5)))
         Assert.Equal(1, Clock.放大镜窗口.counForm)
-        Dim 倍数 = Function() 界面(Function() CType(成员(历, "mConfiguration"), Clock.放大镜).放大倍数)
-        Dim 滚 = Sub(次数 As Integer, 格数 As Integer) 界面(Sub()
-                                                        For 次 As Integer = 1 To 次数
-                                                            调用(镜, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 5, 5, 格数 * 120))
-                                                        Next
-                                                    End Sub)
-        滚(1, 1) : Assert.Equal(3, 倍数())
-        滚(5, -1) : Assert.Equal(1, 倍数())              ' 不小于 1
-        滚(200, 1) : Assert.Equal(160, 倍数())            ' 镜片 240×160，取样区不小于一个像素
-        滚(158, -1)
+        ' 真的滚轮（xdotool 的 X 事件），指针在万年历上：放大镜跟着指针，不在指针下面
+        Dim 滚 = Sub(次数 As Integer, 格数 As Integer, 到 As Integer)
+                    Dim 点 As Point = 界面(Function() 历.PointToScreen(New Point(300, 300)))
+                    Using 鼠标 = Process.Start("xdotool", $"mousemove {点.X} {点.Y} click --repeat {次数} --delay 5 {If(格数 > 0, 4, 5)}")
+                        鼠标.WaitForExit()
+                    End Using
+                    等到(Function() CType(成员(历, "mConfiguration"), Clock.放大镜).放大倍数 = 到)
+                End Sub
+        滚(1, 1, 3)
+        滚(5, -1, 1)              ' 不小于 1
+        滚(200, 1, 160)           ' 镜片 240×160，取样区不小于一个像素
+        滚(158, -1, 2)
         关(镜)
     End Sub
 

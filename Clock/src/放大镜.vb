@@ -13,6 +13,7 @@ Namespace Clock
     ''' </summary>
     Public Class 放大镜窗口
         Inherits Form
+        Implements IMessageFilter
 
         Public Shared counForm As Integer
         Private ReadOnly 配置 As 放大镜
@@ -34,6 +35,7 @@ Namespace Clock
 
         Protected Overrides Sub OnLoad(ByVal e As EventArgs)
             counForm += 1
+            Application.AddMessageFilter(Me)
             MyBase.OnLoad(e)
             刷新_Tick(Nothing, EventArgs.Empty)
             刷新.Start()
@@ -46,6 +48,7 @@ Namespace Clock
 
         Protected Overrides Sub OnFormClosed(ByVal e As FormClosedEventArgs)
             counForm -= 1
+            Application.RemoveMessageFilter(Me)
             刷新.Dispose()
             If 画面 IsNot Nothing Then 画面.Dispose()
             MyBase.OnFormClosed(e)
@@ -67,6 +70,13 @@ Namespace Clock
             配置.放大倍数 = Math.Max(1, Math.Min(配置.放大倍数 + Math.Sign(e.Delta), Math.Min(ClientSize.Width, ClientSize.Height)))
             刷新_Tick(Nothing, EventArgs.Empty)
         End Sub
+
+        ' 放大镜不在指针下面，滚轮消息（WM_MOUSEWHEEL）可能落到别的窗口（Mono 发给指针下的窗口）：一律归放大镜
+        Private Function 截取滚轮(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            If m.Msg <> &H20A Then Return False
+            OnMouseWheel(New MouseEventArgs(MouseButtons.None, 0, 0, 0, CInt(m.WParam.ToInt64() << 32 >> 48)))
+            Return True
+        End Function
 
         ' 取指针周围（窗口大小 / 放大倍数）的屏幕区域，不越出屏幕
         Private Sub 刷新_Tick(ByVal sender As Object, ByVal e As EventArgs)
