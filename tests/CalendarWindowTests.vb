@@ -172,7 +172,9 @@ Public Class CalendarWindowTests
         Assert.Equal("2024/2/1", 表(4, 0))      ' 2024-02-01 是星期四
         Assert.Equal("2024/2/29", 表(4, 4))
         Assert.Null(表(5, 4))
-        Assert.Equal("立春", Split(界面(Function() CStr(成员(历, "信息"))), ",")(19 + 3 * 27))
+        Dim 信息() As String = Split(界面(Function() CStr(成员(历, "信息"))), ",")   ' 每天 27 项
+        Assert.Equal("立春", 信息(19 + 3 * 27))
+        Assert.Equal({"乙丑(牛)月", "丙寅(虎)月"}, {信息(3 + 2 * 27), 信息(3 + 3 * 27)})   ' 月干支以节换月
         Assert.Equal("10 日", 字("号数标签"))
         Assert.Equal("星期六    水瓶座", 字("星期标签"))
         Assert.Equal("农历正月初一(小)", 字("农历标签"))
@@ -443,6 +445,11 @@ Public Class CalendarWindowTests
         Assert.Equal("15 日", 字("号数标签"))
         Assert.Equal("儒略日数2299161", 字("儒略日标签"))
         Assert.Equal("星期五    天秤座", 字("星期标签"))
+        ' 此前按儒略历（百年也闰），此后按格里历
+        到("1500", "2", 1)
+        Assert.Equal(29, 界面(Function() CInt(成员(历, "当月天数"))))
+        到("1900", "2", 1)
+        Assert.Equal(28, 界面(Function() CInt(成员(历, "当月天数"))))
     End Sub
 
     <Fact>

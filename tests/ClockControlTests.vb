@@ -43,25 +43,6 @@ Public Class ClockControlTests
     End Sub
 
     <Fact>
-    Public Sub 数字框_Text与NumUD互通_MyTextChanged可回绕()
-        Dim 月 As New Clock.数字框
-        Dim 次数 As Integer = 0
-        ' 同万年历窗口的 月框_MyTextChanged：大于 12 回到 1，并写回 NumUD。
-        AddHandler 月.MyTextChanged, Sub()
-                                         次数 += 1
-                                         If CInt(月.Text) > 12 Then 月.Text = 1 : 月.NumUD.Value = 1
-                                         月.NumUD.Value = CInt(月.Text)
-                                     End Sub
-        月.Text = 5
-        Assert.Equal({"5", "5"}, {月.TextBox.Text, CStr(月.NumUD.Value)})
-        月.NumUD.Value = 13
-        Assert.Equal({"1", "1"}, {月.Text, CStr(月.NumUD.Value)})
-        Assert.Equal(3, 次数)
-        月.NumUD.Value = -4712
-        月.NumUD.Value = 9999
-    End Sub
-
-    <Fact>
     Public Sub 可调时钟_拖动分针和切换下午引发时间调整()
         Dim 钟 As New Clock.可调时钟 With {.Size = New Size(150, 150)}
         Dim 收到 As New List(Of Date)

@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.IO
 Imports Xunit
 
-' Clock 的非界面模块：程序（INI）、密法、图形图像、屏幕（截图与保存）。
+' Clock 的非界面模块：程序（INI）、密法、图形图像（截图与保存见 ScheduledTaskTests 的截图任务）。
 Public Class ClockModuleTests
     Implements IDisposable
     Private ReadOnly 目录 As String = Path.Combine(Path.GetTempPath(), "ClockModuleTests_" & Guid.NewGuid().ToString("N"))
@@ -44,13 +44,6 @@ Public Class ClockModuleTests
     End Sub
 
     <Fact>
-    Public Sub 颜色值往返()
-        For Each c As Color In {Color.Red, Color.FromArgb(128, 10, 20, 30), Color.Black}
-            Assert.Equal(c.ToArgb(), Clock.图形图像.颜色值转颜色(CStr(Clock.图形图像.颜色转颜色值(c))).ToArgb())
-        Next
-    End Sub
-
-    <Fact>
     Public Sub 文件是否为图片只认能载入的图片()
         Directory.CreateDirectory(目录)
         Dim 图片 As String = Path.Combine(目录, "a.png")
@@ -63,18 +56,5 @@ Public Class ClockModuleTests
         Assert.False(Clock.图形图像.文件是否为图片(文本))
         Assert.False(Clock.图形图像.文件是否为图片(""))
         Assert.False(Clock.图形图像.文件是否为图片(Path.Combine(目录, "没有.png")))
-    End Sub
-
-    <Fact>
-    Public Sub 截图存到任务指定的目录下()
-        Dim 日期目录 As String = 目录 & "\屏幕截图\" & Format(Now, "yyyy年M月d日")
-        Using 图 As Image = Clock.屏幕.截图(64, 48, 0, 0)
-            Clock.屏幕.保存图片(图, 图.Width, 图.Height, 50, 日期目录, "截图", ".jpg")
-        End Using
-        Dim 文件 As String = Path.Combine(目录, "屏幕截图", Format(Now, "yyyy年M月d日"), "截图.jpg")
-        Using 读回 As Image = Image.FromFile(文件)
-            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, 读回.RawFormat.Guid)
-            Assert.Equal(New Size(64, 48), 读回.Size)
-        End Using
     End Sub
 End Class

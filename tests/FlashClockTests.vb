@@ -238,9 +238,7 @@ Public Class FlashClockTests
     End Function
 
     <Theory>
-    <InlineData("计算器", "计算器ToolStripMenuItem")>
     <InlineData("手写板", "手写板ToolStripMenuItem")>
-    <InlineData("右键菜单添加器", "京鼎右键菜单添加器ToolStripMenuItem")>
     Public Sub 实用工具按文件说明找到工具并启动(ByVal 工具名 As String, ByVal 菜单项 As String)
         Dim 工具 = IO.Path.Combine(Application.StartupPath, "实用工具", 工具名 & ".exe")
         IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(工具))

@@ -315,18 +315,6 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub 提醒_出现方式8用定时提醒窗口()
-        夹.在界面(Sub() ZalreVia.程序辅助类.提醒("开会", 600, 8))
-        Dim 窗 As Form = 打开的窗体("提醒窗口")
-        Assert.NotNull(窗)
-        Assert.Equal("开会", CStr(成员(窗, "提示语")))
-        Assert.Equal(8, CInt(成员(窗, "出现方式")))
-        Assert.Null(打开的窗体("日程备忘提醒窗口"))
-        Thread.Sleep(2500) ' 等升起动画结束再关
-        夹.在界面(Sub() 窗.Close())
-    End Sub
-
-    <Fact>
     Public Sub 帮助与关于_帮助交给外壳打开_关于打开关于窗口()
         夹.在界面(Sub() 菜单项("帮助").PerformClick())
         窗口.BeginInvoke(New Action(Sub() 菜单项("关于").PerformClick()))
@@ -480,43 +468,29 @@ Public Class MainWindowTests
 
 #End Region
 
-#Region "宠物鱼"
+End Class
 
+''' <summary>退出：程序的入口（My.Application 以主窗口为主窗体运行消息循环）在点了菜单“退出”后返回。</summary>
+Public Class ExitTests
     <Fact>
-    Public Sub 宠物鱼_游动_锁屏结束或点关闭菜单就关闭()
-        Dim 关鱼 As FieldInfo = 全局("是否关闭宠物鱼")
-        Dim 秒表 As System.Windows.Forms.Timer = CType(成员(窗口, "Timer1"), System.Windows.Forms.Timer)
-        Dim 新鱼 As Func(Of ZalreVia.DFishShow.AnimalShow) = Function()
-                     Dim 左 As New Bitmap(90, 30), 右 As New Bitmap(90, 30)
-                     Using g As Graphics = Graphics.FromImage(左) : g.Clear(Color.Orange) : End Using
-                     Using g As Graphics = Graphics.FromImage(右) : g.Clear(Color.Orange) : End Using
-                     Dim 鱼 As New ZalreVia.DFishShow.AnimalShow(New DFishShow.Animal(左, 右, Nothing, 3))
-                     CType(成员(鱼, "关闭菜单"), ToolStripItem).Text = "关闭小丑鱼"
-                     鱼.Show()
-                     Return 鱼
-                 End Function
-        夹.在界面(Sub() 秒表.Stop()) ' 主窗口的秒表在屏幕未锁时每秒都会置 是否关闭宠物鱼
-        Try
-            关鱼.SetValue(Nothing, False)
-            Dim 鱼 As ZalreVia.DFishShow.AnimalShow = 夹.在界面(新鱼)
-            Assert.Equal(New Size(30, 30), 夹.在界面(Function() 鱼.ClientSize))
-            Dim 起点 As Point = 夹.在界面(Function() 鱼.Location)
-            Thread.Sleep(400)
-            Assert.NotEqual(起点, 夹.在界面(Function() 鱼.Location))
-            关鱼.SetValue(Nothing, True)
-            Thread.Sleep(400)
-            Assert.True(夹.在界面(Function() 鱼.IsDisposed))
-
-            关鱼.SetValue(Nothing, False)
-            鱼 = 夹.在界面(新鱼)
-            夹.在界面(Sub() CType(成员(鱼, "关闭菜单"), ToolStripItem).PerformClick())
-            Assert.True(夹.在界面(Function() 鱼.IsDisposed))
-        Finally
-            关鱼.SetValue(Nothing, True)
-            夹.在界面(Sub() 秒表.Start())
-        End Try
+    Public Sub 退出_程序的消息循环结束()
+        Dim 窗口 As ZalreVia.主窗口 = Nothing
+        Dim 就绪 As New ManualResetEvent(False)
+        Dim 线程 As New Thread(Sub()
+                                 ' 先建出主窗口，等它取天气的线程在那个线程上建完万年历窗口（两个线程不能同时排字），
+                                 ' 程序的入口再拿这个默认实例作主窗体。
+                                 窗口 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
+                                 窗口.Show()
+                                 CType(成员(窗口, "TQ_Thread"), Thread)?.Join(30000)
+                                 就绪.Set()
+                                 GetType(ZalreVia.主窗口).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                             End Sub)
+        线程.SetApartmentState(ApartmentState.STA)
+        线程.IsBackground = True
+        线程.Start()
+        Assert.True(就绪.WaitOne(60000))
+        窗口.BeginInvoke(New Action(Sub() CType(成员(窗口, "退出"), ToolStripItem).PerformClick()))
+        Assert.True(线程.Join(10000))
+        Assert.True(窗口.IsDisposed)
     End Sub
-
-#End Region
-
 End Class

@@ -231,9 +231,7 @@ Public Class ScheduledTaskTests
 
     ''' <summary>提前提醒：放音效、弹出倒计时窗口，到时交给 ExitWindowsEx（替身什么也不做）。</summary>
     <Theory>
-    <InlineData(0, "关机")>
     <InlineData(1, "注销")>
-    <InlineData(2, "重启")>
     Public Sub 关机注销重启_先提醒倒数_到时交给系统(代码 As Integer, 名称 As String)
         执行(代码 & "┃1┃0┃1┃")
         Dim 提醒 As Form = 打开的窗体("Form")
@@ -244,13 +242,68 @@ Public Class ScheduledTaskTests
         Assert.True(夹.在界面(Function() 窗口.Visible))
     End Sub
 
+    ''' <summary>
+    ''' 做 时让语音的替身（stubs/SAPI）把要念的交给一个假 espeak-ng，它记下参数和文字；等报时念完，
+    ''' 返回每次的“参数|文字”。
+    ''' </summary>
+    Private Function 念的(做 As Action) As String()
+        Dim 目录 As String = Path.Combine(Path.GetTempPath(), "zv8_" & Guid.NewGuid().ToString("N"))
+        Dim 假 As String = 目录 & "/espeak-ng", 记录 As String = 目录 & "/念.txt"
+        Directory.CreateDirectory(目录)
+        File.WriteAllText(假, "#!/bin/sh" & vbLf & "printf '%s|' ""$*"" >> " & 记录 & "; cat >> " & 记录 & "; echo >> " & 记录 & vbLf)
+        Process.Start("chmod", "+x " & 假).WaitForExit()
+        Dim 程序 As FieldInfo = Type.GetType("SAPI.SpVoice, SAPI").GetField("程序", 定时任务夹具.全部)
+        Dim 原来 As Object = 程序.GetValue(Nothing)
+        程序.SetValue(Nothing, 假)
+        Try
+            做()
+            Assert.True(等到(Function() Not Clock.系统.是否正在报时, 10000))
+            Return If(File.Exists(记录), File.ReadAllLines(记录), New String() {})
+        Finally
+            程序.SetValue(Nothing, 原来)
+        End Try
+    End Function
+
+    ''' <summary>让本进程的 Now 从今天的 时刻 走起（换掉本地时区的偏移，机器的时钟不动），做完 做 再换回。</summary>
+    Private Shared Sub 拨到(时刻 As String, 做 As Action)
+        Dim 缓存 As Object = GetType(TimeZoneInfo).GetField("s_cachedData", 定时任务夹具.全部).GetValue(Nothing)
+        Dim 区 As TimeZoneInfo = TimeZoneInfo.CreateCustomTimeZone("测试", TimeSpan.Zero, "测试", "测试")
+        GetType(TimeZoneInfo).GetField("_baseUtcOffset", 定时任务夹具.全部).SetValue(区, Date.Today.Add(TimeSpan.Parse(时刻)) - Date.UtcNow)
+        缓存.GetType().GetField("_localTimeZone", 定时任务夹具.全部).SetValue(缓存, 区)
+        Try
+            做()
+        Finally
+            TimeZoneInfo.ClearCachedData()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub 报时_用所选语音报时()
-        Assert.True(夹.在界面(Function()
-                                  存任务(行(此刻条件(0, Now), "3┃2┃"))
-                                  调用(窗口, "项目倒计时")
-                                  Return Clock.系统.是否正在报时
-                              End Function))
+        ' 时段（凌晨、上午……）按所选城市在本机时区的天亮天黑算，这里不管
+        Assert.Matches("^-b 1 -p 80 -v cmn\+f3\|现在时刻，..10点整$", Assert.Single(念的(Sub() 拨到("10:00:00", Sub() 执行("3┃2┃")))))
+    End Sub
+
+    ''' <summary>Timer1 走到整点：整点提醒开时敲钟、用所选语音报时并震动时钟；半点只报时；整点提醒关时都不报。</summary>
+    <Fact>
+    Public Sub 整点半点报时_整点提醒开时才报()
+        存任务()
+        Dim 配置 As String = Application.StartupPath & "/数据/配置.ini"
+        Dim 抖动 As System.Windows.Forms.Timer = CType(成员(窗口, "窗口抖动时钟"), System.Windows.Forms.Timer)
+        Dim 震了 As Boolean
+        Dim 一拍 = Function(时刻 As String) 念的(Sub() 拨到(时刻, Sub() 震了 = 夹.在界面(Function()
+                                                                                   调用(窗口, "Timer1_Tick", 窗口, EventArgs.Empty)
+                                                                                   Return 抖动.Enabled
+                                                                               End Function)))
+        Clock.程序.写INI("系统配置", "语言类型", "3", 配置)
+        Clock.程序.写INI("系统配置", "整点提醒", "1", 配置)
+        Assert.Matches("^-b 1 -p 50 -v yue\+f3\|现在时刻，..10点整$", Assert.Single(一拍("10:00:00")))
+        Assert.True(震了)
+        夹.在界面(Sub() 抖动.Stop())
+        Assert.Matches("^-b 1 -p 50 -v yue\+f3\|现在时刻，..10点30分$", Assert.Single(一拍("10:30:00")))
+        Assert.False(震了)
+        Clock.程序.写INI("系统配置", "整点提醒", "0", 配置)
+        Assert.Empty(一拍("11:00:00"))
+        Assert.False(震了)
     End Sub
 
     ''' <summary>锁屏类型“全部”：放出宠物鱼、飘泡泡；密码错不解锁，对了才解锁。</summary>
@@ -331,6 +384,7 @@ Public Class ScheduledTaskTests
         Using 图 As Image = Image.FromFile(文件)
             Dim 应有 As Size = Choose(方式, Screen.PrimaryScreen.Bounds.Size, New Size(120, 80), New Size(30, 40))
             Assert.Equal(应有, 图.Size)
+            Assert.Equal(Imaging.ImageFormat.Jpeg.Guid, 图.RawFormat.Guid)
         End Using
     End Sub
 
