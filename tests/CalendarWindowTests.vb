@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports System.Threading
 Imports 主窗口夹具
 
@@ -17,9 +16,9 @@ Public Class 万年历夹具
         If Directory.Exists(Path.Combine(Application.StartupPath, "数据")) Then Directory.Delete(Path.Combine(Application.StartupPath, "数据"), True)
         ZalreVia.程序辅助类.生成配置文件() : ZalreVia.程序辅助类.创建节日文件() : ZalreVia.程序辅助类.创建备忘文件()
         ZalreVia.节日相关.初始化节日()
-        GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField("获取天气信息是否成功", 全部).SetValue(Nothing, False)
+        全局("获取天气信息是否成功").SetValue(Nothing, False)
         线程 = 启动界面线程(Sub()
-                            主 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
+                            主 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                             桥 = New Control
                             Dim 句柄 As IntPtr = 桥.Handle      ' 在这个线程上建出窗口
                             CType(主.GetType().GetProperty("万年历", 全部).GetValue(主), ToolStripItem).PerformClick()
@@ -29,19 +28,16 @@ Public Class 万年历夹具
                         End Sub)
     End Sub
 
-    Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
     ''' <summary>关上万年历，再结束界面线程。</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        桥.Invoke(New Action(Sub() 主窗口夹具.默认窗体("万年历窗口").Close()))
-        主窗口夹具.结束界面线程(桥, 线程)
+        桥.Invoke(New Action(Sub() 默认窗体("万年历窗口").Close()))
+        结束界面线程(桥, 线程)
     End Sub
 End Class
 
 Public Class CalendarWindowTests
     Implements IClassFixture(Of 万年历夹具)
     Private ReadOnly 夹 As 万年历夹具
-    Private Const 全部 As BindingFlags = 万年历夹具.全部
 
     Public Sub New(夹具 As 万年历夹具)
         夹 = 夹具
@@ -59,7 +55,7 @@ Public Class CalendarWindowTests
     End Sub
 
     Private Shared Function 历() As Form
-        Return 主窗口夹具.默认窗体("万年历窗口")
+        Return 默认窗体("万年历窗口")
     End Function
 
     ''' <summary>万年历上某个控件的文字（在界面线程上读）。</summary>
@@ -140,10 +136,6 @@ Public Class CalendarWindowTests
 
     Private Function 提示(控件名 As String, Optional 提示名 As String = "工具提示控件") As String
         Return 界面(Function() CType(成员(历, 提示名), ToolTip).GetToolTip(CType(成员(历, 控件名), Control)))
-    End Function
-
-    Private Shared Function 读(键 As String) As String
-        Return Clock.程序.读INI("系统配置", 键, "", Application.StartupPath & "\数据\配置.ini")
     End Function
 
     ''' <summary>从 HH:mm:ss 起头的文字取出时刻，换成分钟。</summary>
@@ -331,13 +323,17 @@ Public Class CalendarWindowTests
         关(镜)
     End Sub
 
-    ''' <summary>北京（天安门）2024-06-21：日出 04:46、日落 19:46（北京时间），折成本机时区的钟点比较。</summary>
-    <Fact>
-    Public Sub 日出日落_所选县某日的时刻写到标签()
+    Private Sub 选北京()
         界面(Sub()
                CType(成员(历, "省份框"), ComboBox).SelectedIndex = 0
                CType(成员(历, "市县框"), ComboBox).SelectedIndex = 0
            End Sub)
+    End Sub
+
+    ''' <summary>北京（天安门）2024-06-21：日出 04:46、日落 19:46（北京时间），折成本机时区的钟点比较。</summary>
+    <Fact>
+    Public Sub 日出日落_所选县某日的时刻写到标签()
+        选北京()
         Assert.Equal("经度 -116°23'", 字("经度坐标标签"))
         到("2024", "6", 21)
         Dim 时差 As Double = TimeZoneInfo.Local.GetUtcOffset(New Date(2024, 6, 21)).TotalMinutes - 480
@@ -349,10 +345,7 @@ Public Class CalendarWindowTests
     ''' <summary>平太阳时 = 世界时 + 经度/15；2024-11-03 时差约 +16 分 26 秒，真太阳时比平太阳时快这么多。</summary>
     <Fact>
     Public Sub 真平太阳时_按所选县和所选日()
-        界面(Sub()
-               CType(成员(历, "省份框"), ComboBox).SelectedIndex = 0
-               CType(成员(历, "市县框"), ComboBox).SelectedIndex = 0
-           End Sub)
+        选北京()
         到("2024", "11", 3)
         界面(Sub() 调用(历, "Timer1_Tick", Nothing, EventArgs.Empty))
         Dim 平太阳 As Double = (Date.UtcNow.TimeOfDay.TotalSeconds + (116 + 23 / 60) * 240) / 60

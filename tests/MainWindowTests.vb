@@ -76,7 +76,21 @@ Public Class 主窗口夹具
         Return 对象.GetType().GetMethod(名称, 全部).Invoke(对象, 参数)
     End Function
 
-    Private Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+    Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
+    Public Shared ReadOnly 配置文件 As String = Application.StartupPath & "\数据\配置.ini"
+
+    Public Shared Function 读(键 As String) As String
+        Return Clock.程序.读INI("系统配置", 键, "", 配置文件)
+    End Function
+
+    Public Shared Sub 写(键 As String, 值 As String)
+        Clock.程序.写INI("系统配置", 键, 值, 配置文件)
+    End Sub
+
+    ''' <summary>系统配置模块（Friend）中的全局变量。</summary>
+    Public Shared Function 全局(名称 As String) As FieldInfo
+        Return GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField(名称, 全部)
+    End Function
 
     ''' <summary>
     ''' 给 窗 所在线程最里层的消息循环发 WM_QUIT，经 窗 送达（Mono 下 Application.ExitThread 把它发到
@@ -133,23 +147,6 @@ Public Class MainWindowTests
     End Sub
 
 #Region "辅助"
-
-    Private Shared ReadOnly 配置文件 As String = Application.StartupPath & "\数据\配置.ini"
-    Private Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    Private Shared Function 读(键 As String) As String
-        Return Clock.程序.读INI("系统配置", 键, "", 配置文件)
-    End Function
-
-    Private Shared Sub 写(键 As String, 值 As String)
-        Clock.程序.写INI("系统配置", 键, 值, 配置文件)
-    End Sub
-
-
-    ''' <summary>系统配置模块（Friend）中的全局变量。</summary>
-    Private Shared Function 全局(名称 As String) As FieldInfo
-        Return GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField(名称, 全部)
-    End Function
 
     ''' <summary>存成 PNG（经文件流，路径中的“\”在 Mono 下也能用）。</summary>
     Private Shared Sub 存图(图 As Bitmap, 路径 As String)
@@ -364,11 +361,7 @@ Public Class MainWindowTests
         写("秒针转动效果", "2") : 写("阴影效果", "1") : 写("语言类型", "3") : 写("锁屏热键", "0|0|无|")
         写("时针颜色", CStr(Color.Olive.ToArgb))
 
-        Dim 设置 As Form = 夹.在界面(Function()
-                                       Dim f As Form = 主窗口夹具.默认窗体("软件设置窗口")
-                                       f.Show()
-                                       Return f
-                                   End Function)
+        Dim 设置 As Form = 打开设置()
         Assert.Contains("测试方案", 夹.在界面(Function() CType(成员(设置, "方案框"), ComboBox).Items.Cast(Of String).ToArray()))
         Assert.Equal(New Object() {"线形", "剑形"}, 夹.在界面(Function() CType(成员(设置, "类型框"), ComboBox).Items.Cast(Of Object).Take(2).ToArray()))
         Assert.True(夹.在界面(Function() CType(成员(设置, "半自动效果单选框"), RadioButton).Checked))
@@ -392,8 +385,7 @@ Public Class MainWindowTests
         夹.在界面(Sub()
                       CType(成员(设置, "阴影"), CheckBox).Checked = False
                       调用(设置, "阴影_Click", 设置, EventArgs.Empty)
-                      Dim 热键 As Object = 成员(设置, "热键框")
-                      热键.Text = "Ctrl + Alt + L" : 热键.热键A值 = "3" : 热键.热键B值 = "76"
+                      调用(成员(设置, "热键框").TextBox, "OnKeyDown", New KeyEventArgs(Keys.Control Or Keys.Alt Or Keys.L))
                       设置.Close()
                   End Sub)
         Assert.Equal("0", 读("阴影效果"))
@@ -401,29 +393,27 @@ Public Class MainWindowTests
         Assert.Equal("150|100|", 读("针心位置"))
     End Sub
 
+    Private Function 打开设置() As Form
+        Return 夹.在界面(Function()
+                             Dim f As Form = 默认窗体("软件设置窗口")
+                             f.Show()
+                             Return f
+                         End Function)
+    End Function
+
     <Fact>
     Public Sub 界面设置_桌面右键菜单_勾选后重开仍勾选()
-        Dim 打开 = Function() 夹.在界面(Function()
-                                          Dim f As Form = 主窗口夹具.默认窗体("软件设置窗口")
-                                          f.Show()
-                                          Return f
-                                      End Function)
-        Dim 设置 As Form = 打开()
-        夹.在界面(Sub()
-                      CType(成员(设置, "右键菜单"), CheckBox).Checked = True
-                      调用(设置, "右键菜单_Click", 设置, EventArgs.Empty)
-                      设置.Close()
-                  End Sub)
-        设置 = 打开()
-        Assert.True(夹.在界面(Function() CType(成员(设置, "右键菜单"), CheckBox).Checked))
-        夹.在界面(Sub()
-                      CType(成员(设置, "右键菜单"), CheckBox).Checked = False
-                      调用(设置, "右键菜单_Click", 设置, EventArgs.Empty)
-                      设置.Close()
-                  End Sub)
-        设置 = 打开()
-        Assert.False(夹.在界面(Function() CType(成员(设置, "右键菜单"), CheckBox).Checked))
-        夹.在界面(Sub() 设置.Close())
+        For Each 勾 As Boolean In {True, False}
+            Dim 设置 As Form = 打开设置()
+            夹.在界面(Sub()
+                          CType(成员(设置, "右键菜单"), CheckBox).Checked = 勾
+                          调用(设置, "右键菜单_Click", 设置, EventArgs.Empty)
+                          设置.Close()
+                      End Sub)
+            设置 = 打开设置()
+            Assert.Equal(勾, 夹.在界面(Function() CType(成员(设置, "右键菜单"), CheckBox).Checked))
+            夹.在界面(Sub() 设置.Close())
+        Next
     End Sub
 
 #End Region
@@ -556,7 +546,7 @@ Public Class ExitTests
         Dim 线程 As New Thread(Sub()
                                  ' 先建出主窗口，等它取天气的线程在那个线程上建完万年历窗口（两个线程不能同时排字），
                                  ' 程序的入口再拿这个默认实例作主窗体。
-                                 窗口 = CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口)
+                                 窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                                  窗口.Show()
                                  CType(成员(窗口, "TQ_Thread"), Thread)?.Join(30000)
                                  就绪.Set()

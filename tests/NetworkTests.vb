@@ -1,28 +1,18 @@
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
-Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
+Imports 主窗口夹具
 
 ' 两项联网功能对着 stubs/servers 的替身服务器（Servers.exe，由测试自己启动、结束）：
 ' 主窗口.获取天气信息 读 天气地址信息 第 6 项的地址；校时窗口 向 [系统配置] 校时服务器 的 13 号端口要时间。
 ' 每个测试在自己的 STA 线程上运行，用的是这个线程上的默认窗体实例（与程序一样）。
 Public Class NetworkTests
 
-    Private Shared ReadOnly 配置文件 As String = Application.StartupPath & "\数据\配置.ini"
-    Private Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
     Private Const 城市 As String = "直辖市|北京|城区|0|0|0|http://127.0.0.1:"
 
 #Region "辅助"
-
-    Private Shared Function 读(键 As String) As String
-        Return Clock.程序.读INI("系统配置", 键, "", 配置文件)
-    End Function
-
-    Private Shared Sub 写(键 As String, 值 As String)
-        Clock.程序.写INI("系统配置", 键, 值, 配置文件)
-    End Sub
 
     Private Shared Function 空闲端口() As Integer
         Dim 监听 As New TcpListener(IPAddress.Loopback, 0)
@@ -62,14 +52,12 @@ Public Class NetworkTests
         If 错误 IsNot Nothing Then ExceptionDispatchInfo.Capture(错误).Throw()
     End Sub
 
-
-    ''' <summary>窗体的控件（设计器生成的 Friend WithEvents 成员）。</summary>
     Private Shared Function 控件(窗体 As Object, 名称 As String) As Control
-        Return CType(窗体.GetType().GetProperty(名称, 全部).GetValue(窗体), Control)
+        Return CType(成员(窗体, 名称), Control)
     End Function
 
     Private Shared Function 天气成功() As Boolean
-        Return CBool(GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField("获取天气信息是否成功", 全部).GetValue(Nothing))
+        Return CBool(全局("获取天气信息是否成功").GetValue(Nothing))
     End Function
 
     ''' <summary>替身的数据文件：发布于 12 月 31 日，三天跨年；今天的白天图标空缺。</summary>
@@ -116,13 +104,13 @@ Public Class NetworkTests
         Try
             写("天气地址信息", 城市 & 端口 & "/weather1d/101010100.shtml|")
             在界面线程(Sub()
-                      CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口).获取天气信息()
+                      CType(默认窗体("主窗口"), ZalreVia.主窗口).获取天气信息()
                       Assert.True(天气成功())
                       Assert.Equal("3℃|西北风2级|45%|弱|11:30|", 读("现在天气实况"))
                       Assert.Equal("12月31日 晴|-3℃/5℃|北风转南风3-4级|n00.png|n00.png|" &
                                    "1月1日 多云|-2℃/6℃|北风小于3级|d01.png|n01.png|" &
                                    "1月2日 阴|-4℃/4℃|东风转南风大于7级|d02.png|n02.png|", 读("最近三日天气"))
-                      Dim 面板 As ZalreVia.万年历窗口 = CType(主窗口夹具.默认窗体("万年历窗口"), ZalreVia.万年历窗口)
+                      Dim 面板 As ZalreVia.万年历窗口 = CType(默认窗体("万年历窗口"), ZalreVia.万年历窗口)
                       Dim 提示 As ToolTip = CType(面板.GetType().GetProperty("时辰提示控件", 全部).GetValue(面板), ToolTip)
                       For 次 As Integer = 1 To 2     ' 先是获取时直接填写，再是万年历打开时从设置读回
                           Assert.Equal("北京>城区  晴", 控件(面板, "城市标签").Text)
@@ -155,9 +143,9 @@ Public Class NetworkTests
                 写("现在天气实况", 实况)
                 写("最近三日天气", 三日)
                 在界面线程(Sub()
-                          CType(主窗口夹具.默认窗体("主窗口"), ZalreVia.主窗口).获取天气信息()
+                          CType(默认窗体("主窗口"), ZalreVia.主窗口).获取天气信息()
                           Assert.False(天气成功(), 情形)
-                          Dim 面板 As Form = 主窗口夹具.默认窗体("万年历窗口")
+                          Dim 面板 As Form = 默认窗体("万年历窗口")
                           Assert.Equal("北京>城区", 控件(面板, "城市标签").Text)
                           Assert.Equal("获取天气信息失败", 控件(面板, "风力标签").Text)
                       End Sub)
@@ -175,7 +163,7 @@ Public Class NetworkTests
         Dim 服务器 As Process = 启动服务器("daytime 13")
         Try
             在界面线程(Sub()
-                      Dim 窗口 As Form = 主窗口夹具.默认窗体("校时窗口")
+                      Dim 窗口 As Form = 默认窗体("校时窗口")
                       窗口.Show()
                       Try
                           For Each 时区 As String In {"(UTC+08:00)", "(UTC-03:30)", "(UTC)"}
@@ -202,7 +190,7 @@ Public Class NetworkTests
     Public Sub 校时_服务器不应答_显示失败()
         写("校时服务器", "127.0.0.1")
         在界面线程(Sub()
-                  Dim 窗口 As Form = 主窗口夹具.默认窗体("校时窗口")
+                  Dim 窗口 As Form = 默认窗体("校时窗口")
                   窗口.Show()
                   Try
                       Assert.Equal("获取服务器时间失败！可换服务器重试。", 取服务器时间(窗口, "(UTC+08:00)"))

@@ -14,7 +14,6 @@ Public Class 定时任务夹具
 
     Public 窗口 As ZalreVia.主窗口
     Private ReadOnly 界面线程 As Thread
-    Public Const 全部 As BindingFlags = BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic
 
     Public Sub New()
         If Directory.Exists(Application.StartupPath & "/数据") Then Directory.Delete(Application.StartupPath & "/数据", True)
@@ -38,7 +37,7 @@ Public Class 定时任务夹具
         For Each 目录 As String In Directory.GetDirectories(Path.GetTempPath(), "zv8_*") ' 截图任务的目录
             Directory.Delete(目录, True)
         Next
-        主窗口夹具.结束界面线程(窗口, 界面线程)
+        结束界面线程(窗口, 界面线程)
     End Sub
 End Class
 
@@ -62,11 +61,6 @@ Public Class ScheduledTaskTests
     Private Shared ReadOnly 定时文件 As String = Application.StartupPath & "/数据/定时设置.ds"
     Private Shared ReadOnly GB As Encoding = Encoding.GetEncoding("gb2312")
 
-
-    Private Shared Function 全局(名称 As String) As FieldInfo
-        Return GetType(ZalreVia.主窗口).Assembly.GetType("ZalreVia.系统配置模块").GetField(名称, 定时任务夹具.全部)
-    End Function
-
     ''' <summary>定时设置.ds 的一行：条件 Chr(8) 任务 Chr(8)。</summary>
     Private Shared Function 行(条件 As String, 任务 As String) As String
         Return 条件 & Chr(8) & 任务 & Chr(8)
@@ -76,7 +70,7 @@ Public Class ScheduledTaskTests
     Private Sub 存任务(ParamArray 行们() As String)
         File.WriteAllText(定时文件, String.Concat(行们.Select(Function(x) x & vbCrLf)), GB)
         夹.在界面(Sub()
-                      调用(主窗口夹具.默认窗体("定时任务窗口"), "定时列表框加载任务项目")
+                      调用(默认窗体("定时任务窗口"), "定时列表框加载任务项目")
                       Array.Clear(窗口.项目序号, 0, 窗口.项目序号.Length)
                   End Sub)
     End Sub
@@ -169,7 +163,7 @@ Public Class ScheduledTaskTests
         走一拍()
         Assert.Empty(截图文件(到))
         夹.在界面(Sub()
-                      GetType(ZalreVia.主窗口).GetField("今天号数", 定时任务夹具.全部).SetValue(窗口, Now.AddDays(-1))
+                      GetType(ZalreVia.主窗口).GetField("今天号数", 全部).SetValue(窗口, Now.AddDays(-1))
                       调用(窗口, "Timer1_Tick", Nothing, EventArgs.Empty)
                   End Sub)
         Assert.Single(截图文件(到))
@@ -258,7 +252,7 @@ Public Class ScheduledTaskTests
         Directory.CreateDirectory(目录)
         File.WriteAllText(假, "#!/bin/sh" & vbLf & "printf '%s|' ""$*"" >> " & 记录 & "; cat >> " & 记录 & "; echo >> " & 记录 & vbLf)
         Process.Start("chmod", "+x " & 假).WaitForExit()
-        Dim 程序 As FieldInfo = Type.GetType("SAPI.SpVoice, SAPI").GetField("程序", 定时任务夹具.全部)
+        Dim 程序 As FieldInfo = Type.GetType("SAPI.SpVoice, SAPI").GetField("程序", 全部)
         Dim 原来 As Object = 程序.GetValue(Nothing)
         程序.SetValue(Nothing, 假)
         Try
@@ -272,10 +266,10 @@ Public Class ScheduledTaskTests
 
     ''' <summary>让本进程的 Now 从今天的 时刻 走起（换掉本地时区的偏移，机器的时钟不动），做完 做 再换回。</summary>
     Private Shared Sub 拨到(时刻 As String, 做 As Action)
-        Dim 缓存 As Object = GetType(TimeZoneInfo).GetField("s_cachedData", 定时任务夹具.全部).GetValue(Nothing)
+        Dim 缓存 As Object = GetType(TimeZoneInfo).GetField("s_cachedData", 全部).GetValue(Nothing)
         Dim 区 As TimeZoneInfo = TimeZoneInfo.CreateCustomTimeZone("测试", TimeSpan.Zero, "测试", "测试")
-        GetType(TimeZoneInfo).GetField("_baseUtcOffset", 定时任务夹具.全部).SetValue(区, Date.Today.Add(TimeSpan.Parse(时刻)) - Date.UtcNow)
-        缓存.GetType().GetField("_localTimeZone", 定时任务夹具.全部).SetValue(缓存, 区)
+        GetType(TimeZoneInfo).GetField("_baseUtcOffset", 全部).SetValue(区, Date.Today.Add(TimeSpan.Parse(时刻)) - Date.UtcNow)
+        缓存.GetType().GetField("_localTimeZone", 全部).SetValue(缓存, 区)
         Try
             做()
         Finally
@@ -293,21 +287,20 @@ Public Class ScheduledTaskTests
     <Fact>
     Public Sub 整点半点报时_整点提醒开时才报()
         存任务()
-        Dim 配置 As String = Application.StartupPath & "/数据/配置.ini"
         Dim 抖动 As System.Windows.Forms.Timer = CType(成员(窗口, "窗口抖动时钟"), System.Windows.Forms.Timer)
         Dim 震了 As Boolean
         Dim 一拍 = Function(时刻 As String) 念的(Sub() 拨到(时刻, Sub() 震了 = 夹.在界面(Function()
                                                                                    调用(窗口, "Timer1_Tick", 窗口, EventArgs.Empty)
                                                                                    Return 抖动.Enabled
                                                                                End Function)))
-        Clock.程序.写INI("系统配置", "语言类型", "3", 配置)
-        Clock.程序.写INI("系统配置", "整点提醒", "1", 配置)
+        写("语言类型", "3")
+        写("整点提醒", "1")
         Assert.Matches("^-b 1 -p 50 -v yue\+f3\|现在时刻，..10点整$", Assert.Single(一拍("10:00:00")))
         Assert.True(震了)
         夹.在界面(Sub() 抖动.Stop())
         Assert.Matches("^-b 1 -p 50 -v yue\+f3\|现在时刻，..10点30分$", Assert.Single(一拍("10:30:00")))
         Assert.False(震了)
-        Clock.程序.写INI("系统配置", "整点提醒", "0", 配置)
+        写("整点提醒", "0")
         Assert.Empty(一拍("11:00:00"))
         Assert.False(震了)
     End Sub
@@ -440,7 +433,7 @@ Public Class ScheduledTaskTests
     Private Function 打开定时任务窗口() As Form
         Return 夹.在界面(Function()
                              CType(成员(窗口, "定时设置"), ToolStripItem).PerformClick()
-                             Return 主窗口夹具.默认窗体("定时任务窗口")
+                             Return 默认窗体("定时任务窗口")
                          End Function)
     End Function
 
@@ -459,7 +452,7 @@ Public Class ScheduledTaskTests
         Dim 开关 As CheckBox = CType(成员(定时, "复选框1"), CheckBox)
         Assert.True(夹.在界面(Function() 开关.Checked)) ' 首次启动的设置：开
         夹.在界面(Sub() 调用(开关, "OnClick", EventArgs.Empty))
-        Assert.Equal("0", Clock.程序.读INI("系统配置", "整点提醒", "", Application.StartupPath & "/数据/配置.ini"))
+        Assert.Equal("0", 读("整点提醒"))
 
         夹.在界面(Sub() ' 先后选两行（文字相同）：只有后选的一行选中、被删除
                       For Each 项 As ListViewItem In {0, 2}.Select(Function(i) CType(成员(定时, "任务表格框"), ListView).Items(i))
@@ -477,7 +470,7 @@ Public Class ScheduledTaskTests
         回答(DialogResult.Yes)
         Assert.True(等到(Function() 表格文字(定时).Length = 0))
         Assert.Equal("", File.ReadAllText(定时文件, GB))
-        夹.在界面(Sub() 定时.Close())
+        夹.在界面(Sub() 调用(成员(定时, "关闭按钮1"), "OnClick", EventArgs.Empty))
         Assert.Same(成员(窗口, "菜单"), 窗口.ContextMenuStrip)
     End Sub
 
@@ -497,7 +490,9 @@ Public Class ScheduledTaskTests
                                      End Function)
         稍后(Sub() 成员(编辑, "任务框").SelectedIndex = 5)
         Dim 提醒设置 As Form = 等窗体("提醒设置窗口")
+        Dim 竖线 As New KeyPressEventArgs("|"c)
         夹.在界面(Sub()
+                      调用(成员(提醒设置, "提示文本框").TextBox, "OnKeyPress", 竖线) ' 键入的分隔符会拆坏任务行
                       成员(提醒设置, "复选框1").Checked = False ' 不放声音、不震动、不显示备忘
                       成员(提醒设置, "复选框3").Checked = False
                       成员(提醒设置, "复选框4").Checked = False
@@ -505,6 +500,7 @@ Public Class ScheduledTaskTests
                       成员(提醒设置, "数字框2").Value = 3
                       CType(成员(提醒设置, "确定按钮"), Button).PerformClick()
                   End Sub)
+        Assert.True(竖线.Handled)
         稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
         回答(DialogResult.No)
         Assert.True(等到(Function() 夹.在界面(Function() 编辑.IsDisposed)))
@@ -536,7 +532,17 @@ Public Class ScheduledTaskTests
                      稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
                      回答(继续)
                  End Sub
+        Dim 钟 As Object = 成员(编辑, "可调时钟1")
+        夹.在界面(Sub() ' 把可调时钟的分针从 2 点拖到 3 点，再点上午/下午小按钮：此日的时间框随之
+                      成员(编辑, "单选框1").Checked = True
+                      钟.设置时间(#1/2/2020 10:10:30 AM#)
+                      调用(钟, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 114, 55, 0))
+                      调用(钟, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, 119, 75, 0))
+                      调用(钟, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 119, 75, 0))
+                      调用(钟, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 75, 118, 0))
+                  End Sub)
         Dim 时刻 As String = 夹.在界面(Function() 成员(编辑, "日期框1").Text & " " & 成员(编辑, "时间框1").Text)
+        Assert.EndsWith(" 22:15:30", 时刻)
         添加("单选框1", 10, Sub(框)
                               成员(框, "文本框1").Text = "不是网址"
                               稍后(Sub() CType(成员(框, "确定按钮"), Button).PerformClick())
