@@ -394,7 +394,6 @@ Public Class CalendarWindowTests
         关(设)
     End Sub
 
-    ''' <summary>用 添加节日窗口 加公历、农历闰月、星期（最后一个星期一）三种节日，各自的日子上就显示出来。</summary>
     <Fact>
     Public Sub 添加节日_公历农历闰月和第几个星期几_显示在当天()
         Dim 设 As Form = 模态("万年历设置窗口", Sub() 调用(历, "设置按钮_Click", Nothing, EventArgs.Empty))

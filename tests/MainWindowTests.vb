@@ -6,13 +6,26 @@ Imports 主窗口夹具
 
 ' 主窗口（京鼎石英钟的启动窗口）各项功能的测试。窗口和它打开的窗口都在夹具的界面线程上建立并
 ' 运行消息循环（VB 的默认窗体实例按线程区分），测试通过 在界面 把操作交给那个线程执行。
-' 设置都写在 StartupPath\数据\配置.ini，即测试程序所在的文件夹。
+
+''' <summary>在界面线程上运行的主窗口。</summary>
+Public Class 界面夹具
+    Public 窗口 As ZalreVia.主窗口
+
+    ''' <summary>在界面线程上执行并返回结果。</summary>
+    Public Function 在界面(Of T)(做 As Func(Of T)) As T
+        Return CType(窗口.Invoke(做), T)
+    End Function
+
+    Public Sub 在界面(做 As Action)
+        窗口.Invoke(做)
+    End Sub
+End Class
 
 ''' <summary>首次启动主窗口：清掉数据和界面文件夹，在专用的 STA 线程上显示默认的主窗口并运行消息循环。</summary>
 Public Class 主窗口夹具
+    Inherits 界面夹具
     Implements IDisposable
 
-    Public 窗口 As ZalreVia.主窗口
     Public 启动后大小 As Size
     Public 启动时面板 As String
     Private ReadOnly 界面线程 As Thread
@@ -26,10 +39,9 @@ Public Class 主窗口夹具
                               窗口.Show()
                               ' 启动时开出的取天气线程会在它自己的线程上建万年历窗口；等它做完再让界面线程画图，
                               ' 免得两个线程同时排字（libgdiplus 不能）。
-                              Dim 天气线程 As Thread = CType(GetType(ZalreVia.主窗口).GetField("TQ_Thread", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(窗口), Thread)
-                              If 天气线程 IsNot Nothing Then 天气线程.Join(30000)
+                              CType(成员(窗口, "TQ_Thread"), Thread)?.Join(30000)
                               启动后大小 = 窗口.Size
-                              启动时面板 = Application.StartupPath & Clock.程序.读INI("系统配置", "图片路径", "", Application.StartupPath & "\数据\配置.ini")
+                              启动时面板 = Application.StartupPath & 读("图片路径")
                           End Sub)
     End Sub
 
@@ -47,15 +59,6 @@ Public Class 主窗口夹具
         就绪.WaitOne(60000)
         Return 线程
     End Function
-
-    ''' <summary>在界面线程上执行并返回结果。</summary>
-    Public Function 在界面(Of T)(做 As Func(Of T)) As T
-        Return CType(窗口.Invoke(做), T)
-    End Function
-
-    Public Sub 在界面(做 As Action)
-        窗口.Invoke(做)
-    End Sub
 
     ''' <summary>主程序某个窗体类的默认实例（My.Forms.X），须在界面线程上调用。</summary>
     Public Shared Function 默认窗体(名称 As String) As Form
@@ -544,8 +547,7 @@ Public Class ExitTests
         Dim 窗口 As ZalreVia.主窗口 = Nothing
         Dim 就绪 As New ManualResetEvent(False)
         Dim 线程 As New Thread(Sub()
-                                 ' 先建出主窗口，等它取天气的线程在那个线程上建完万年历窗口（两个线程不能同时排字），
-                                 ' 程序的入口再拿这个默认实例作主窗体。
+                                 ' 程序的入口拿这个默认实例作主窗体
                                  窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
                                  窗口.Show()
                                  CType(成员(窗口, "TQ_Thread"), Thread)?.Join(30000)

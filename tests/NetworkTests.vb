@@ -69,6 +69,20 @@ Public Class NetworkTests
         Return 文件
     End Function
 
+    ''' <summary>校时服务器设为本机，在界面线程上打开校时窗口做 做，做完关上。</summary>
+    Private Shared Sub 在校时窗口(做 As Action(Of Form))
+        写("校时服务器", "127.0.0.1")
+        在界面线程(Sub()
+                  Dim 窗口 As Form = 默认窗体("校时窗口")
+                  窗口.Show()
+                  Try
+                      做(窗口)
+                  Finally
+                      窗口.Close()
+                  End Try
+              End Sub)
+    End Sub
+
     ''' <summary>在“获取服务器时间”状态下按下 校时按钮，等取时间的线程做完。</summary>
     Private Shared Function 取服务器时间(窗口 As Form, 时区 As String) As String
         Dim 时区框 As ComboBox = CType(控件(窗口, "时区框"), ComboBox)
@@ -159,27 +173,20 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub 校时_从Daytime替身取得时间_按所选时区偏移_校正与手工校时()
-        写("校时服务器", "127.0.0.1")
         Dim 服务器 As Process = 启动服务器("daytime 13")
         Try
-            在界面线程(Sub()
-                      Dim 窗口 As Form = 默认窗体("校时窗口")
-                      窗口.Show()
-                      Try
-                          For Each 时区 As String In {"(UTC+08:00)", "(UTC-03:30)", "(UTC)"}
-                              Dim 应为 As Date = Date.UtcNow.AddMinutes(If(时区 = "(UTC+08:00)", 480, If(时区 = "(UTC)", 0, -210)))
-                              Dim 服务器时间 As Date = DateTime.ParseExact(取服务器时间(窗口, 时区), "yyyy-M-d H:mm:ss", Nothing)
-                              Assert.InRange((服务器时间 - 应为).TotalSeconds, -3, 5)
-                              Assert.Equal("校 正", 控件(窗口, "校时按钮").Text)
-                          Next
-                          ' 设置本机时钟经 SetLocalTime 到 Windows 的替身为止，本机时钟不变
-                          Assert.Equal("本机时间已被校正。", 按下取消息(窗口, "校时按钮"))
-                          Assert.Equal("获取服务器时间", 控件(窗口, "校时按钮").Text)
-                          Assert.Equal("本机时间已被校正为指定时间。", 按下取消息(窗口, "手工校时按钮"))
-                          Assert.True(窗口.Visible)
-                      Finally
-                          窗口.Close()
-                      End Try
+            在校时窗口(Sub(窗口)
+                      For Each 时区 As String In {"(UTC+08:00)", "(UTC-03:30)", "(UTC)"}
+                          Dim 应为 As Date = Date.UtcNow.AddMinutes(If(时区 = "(UTC+08:00)", 480, If(时区 = "(UTC)", 0, -210)))
+                          Dim 服务器时间 As Date = DateTime.ParseExact(取服务器时间(窗口, 时区), "yyyy-M-d H:mm:ss", Nothing)
+                          Assert.InRange((服务器时间 - 应为).TotalSeconds, -3, 5)
+                          Assert.Equal("校 正", 控件(窗口, "校时按钮").Text)
+                      Next
+                      ' 设置本机时钟经 SetLocalTime 到 Windows 的替身为止，本机时钟不变
+                      Assert.Equal("本机时间已被校正。", 按下取消息(窗口, "校时按钮"))
+                      Assert.Equal("获取服务器时间", 控件(窗口, "校时按钮").Text)
+                      Assert.Equal("本机时间已被校正为指定时间。", 按下取消息(窗口, "手工校时按钮"))
+                      Assert.True(窗口.Visible)
                   End Sub)
         Finally
             停止(服务器)
@@ -188,16 +195,9 @@ Public Class NetworkTests
 
     <Fact>
     Public Sub 校时_服务器不应答_显示失败()
-        写("校时服务器", "127.0.0.1")
-        在界面线程(Sub()
-                  Dim 窗口 As Form = 默认窗体("校时窗口")
-                  窗口.Show()
-                  Try
-                      Assert.Equal("获取服务器时间失败！可换服务器重试。", 取服务器时间(窗口, "(UTC+08:00)"))
-                      Assert.Equal("获取服务器时间", 控件(窗口, "校时按钮").Text)
-                  Finally
-                      窗口.Close()
-                  End Try
+        在校时窗口(Sub(窗口)
+                  Assert.Equal("获取服务器时间失败！可换服务器重试。", 取服务器时间(窗口, "(UTC+08:00)"))
+                  Assert.Equal("获取服务器时间", 控件(窗口, "校时按钮").Text)
               End Sub)
     End Sub
 End Class

@@ -10,9 +10,9 @@ Imports 主窗口夹具
 
 ''' <summary>首次启动的主窗口（秒表停住），运行在专用的 STA 线程上。</summary>
 Public Class 定时任务夹具
+    Inherits 界面夹具
     Implements IDisposable
 
-    Public 窗口 As ZalreVia.主窗口
     Private ReadOnly 界面线程 As Thread
 
     Public Sub New()
@@ -23,14 +23,6 @@ Public Class 定时任务夹具
                               窗口.Show()
                               CType(成员(窗口, "Timer1"), System.Windows.Forms.Timer).Stop()
                           End Sub)
-    End Sub
-
-    Public Function 在界面(Of T)(做 As Func(Of T)) As T
-        Return CType(窗口.Invoke(做), T)
-    End Function
-
-    Public Sub 在界面(做 As Action)
-        窗口.Invoke(做)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -474,7 +466,6 @@ Public Class ScheduledTaskTests
         Assert.Same(成员(窗口, "菜单"), 窗口.ContextMenuStrip)
     End Sub
 
-    ''' <summary>添加“每天”（除外周六或周日）的提醒：提醒设置窗口填任务数据，存成一行，到点弹出提醒。</summary>
     <Fact>
     Public Sub 任务项目设置窗口_每天提醒_存成一行_到点弹出()
         存任务()
