@@ -95,8 +95,11 @@ Partial Public Class 主窗口
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         ' The Finally block runs the base Dispose even if disposing the component container
         ' throws. The container is Nothing when the designer has added no components.
+        ' The tray icon is disposed by name: Mono leaves it out of the container, and Application.Exit
+        ' raises no FormClosed there, so its finalizer would remove it after the X11 driver has gone.
         Try
             If disposing AndAlso components IsNot Nothing Then
+                通知栏提示.Dispose()
                 components.Dispose()
             End If
         Finally

@@ -427,7 +427,7 @@ Partial Public Class 主窗口
         If x < 0 Then x = 0
         If y < 0 Then y = 0
         If x > 屏幕宽度 - Me.Width Then x = 屏幕宽度 - Me.Width
-        If y > 屏幕宽度 - Me.Height Then y = 屏幕宽度 - Me.Height
+        If y > 屏幕高度 - Me.Height Then y = 屏幕高度 - Me.Height
         程序.写INI("系统配置", "窗口位置", CStr(x) & "|" & CStr(y) & "|", 配置文件路径)
         程序辅助类.设置主窗口位置()
     End Sub

@@ -8,6 +8,8 @@ Partial Class Flash窗口
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             If disposing AndAlso components IsNot Nothing Then
+                ' Mono leaves the tray icon out of the container; its finalizer would remove it after the X11 driver has gone.
+                通知栏提示.Dispose()
                 components.Dispose()
             End If
         Finally
