@@ -19,6 +19,21 @@ Public Class 界面夹具
     Public Sub 在界面(做 As Action)
         窗口.Invoke(做)
     End Sub
+
+    ''' <summary>界面线程上某类未销毁的可见窗体（有几个时取最后打开的），没有则为 Nothing。</summary>
+    Public Function 打开的窗体(类型名 As String) As Form
+        Return 在界面(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType().Name = 类型名 AndAlso Not f.IsDisposed AndAlso f.Visible))
+    End Function
+
+    ''' <summary>等程序打开的某类窗体出现，最多 10 秒。</summary>
+    Public Function 等窗体(类型名 As String) As Form
+        For 次 As Integer = 1 To 100
+            Dim 窗 As Form = 打开的窗体(类型名)
+            If 窗 IsNot Nothing Then Return 窗
+            Thread.Sleep(100)
+        Next
+        Throw New TimeoutException(类型名)
+    End Function
 End Class
 
 ''' <summary>首次启动主窗口：清掉数据和界面文件夹，在专用的 STA 线程上显示默认的主窗口并运行消息循环。</summary>
@@ -163,10 +178,6 @@ Public Class MainWindowTests
         Return CType(成员(窗口, 名称), ToolStripItem)
     End Function
 
-    Private Function 打开的窗体(类型名 As String) As Form
-        Return 夹.在界面(Function() Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType().Name = 类型名 AndAlso Not f.IsDisposed))
-    End Function
-
 #End Region
 
 #Region "启动与钟面"
@@ -194,12 +205,7 @@ Public Class MainWindowTests
         ' 所选方案的图片不见了：换回内置样式（先弹提示），钟面照样画得出。
         写("图片路径", "\界面\32位Png格式\已删除.png")
         窗口.BeginInvoke(New Action(Sub() 窗口.加载软件设置()))
-        Dim 提示 As Form = Nothing
-        For 次 As Integer = 1 To 100
-            提示 = 打开的窗体("MessageBoxForm")
-            If 提示 IsNot Nothing Then Exit For
-            Thread.Sleep(100)
-        Next
+        Dim 提示 As Form = 夹.等窗体("MessageBoxForm")
         夹.在界面(Sub() 提示.Close())
         Assert.Equal("\界面\32位Png格式\水晶球_蓝.png", 读("图片路径"))
         夹.在界面(Sub()
@@ -322,12 +328,11 @@ Public Class MainWindowTests
         Dim 备忘 As String = Application.StartupPath & "\数据\日程备忘.bw"
         File.WriteAllText(备忘, Format(Now.AddDays(-1), "yyyy年MM月dd日") & " 星期一┃昨天的事┃" & vbCrLf, Encoding.GetEncoding("gb2312"))
         夹.在界面(Sub() 菜单项("今日提示").PerformClick())
-        Assert.Null(打开的窗体("日程备忘提醒窗口"))
+        Assert.Null(夹.打开的窗体("日程备忘提醒窗口"))
 
         File.WriteAllText(备忘, Format(Now, "yyyy年MM月dd日") & " 星期一┃交报告" & Chr(8) & "带伞┃" & vbCrLf, Encoding.GetEncoding("gb2312"))
         夹.在界面(Sub() 菜单项("今日提示").PerformClick())
-        Dim 窗 As Form = 打开的窗体("日程备忘提醒窗口")
-        Assert.NotNull(窗)
+        Dim 窗 As Form = 夹.等窗体("日程备忘提醒窗口")
         Assert.Equal("交报告" & vbCrLf & "带伞", CStr(成员(窗, "提示语")))
         Assert.InRange(CInt(成员(窗, "时间")), 590, 600)
         Thread.Sleep(2500) ' 等滑入动画结束再关
@@ -342,7 +347,7 @@ Public Class MainWindowTests
             If CBool(全局("关于窗口是否打开").GetValue(Nothing)) Then Exit For
             Thread.Sleep(100)
         Next
-        Dim 窗 As Form = 打开的窗体("关于窗口")
+        Dim 窗 As Form = 夹.打开的窗体("关于窗口")
         Assert.NotNull(窗)
         夹.在界面(Sub() 调用(窗, "标签_Click", 成员(窗, "Label5"), EventArgs.Empty)) ' E-mail 交给外壳，程序照常
         Assert.Null(窗口.ContextMenuStrip)
@@ -425,17 +430,18 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub 拖动后松开_保存位置并限在屏幕内()
+        Dim 底 As Integer = Screen.PrimaryScreen.Bounds.Height - 窗口.Height
         夹.在界面(Sub()
-                      窗口.Location = New Point(-30, 40)
+                      窗口.Location = New Point(-30, 底 + 100)
                       调用(窗口, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))
                   End Sub)
-        Assert.Equal("0|40|", 读("窗口位置"))
+        Assert.Equal("0|" & 底 & "|", 读("窗口位置"))
         ' 下次启动（Shown）按设置摆放
         夹.在界面(Sub()
                       窗口.Location = New Point(300, 300)
                       ZalreVia.程序辅助类.设置主窗口位置()
                   End Sub)
-        Assert.Equal(New Point(0, 40), 夹.在界面(Function() 窗口.Location))
+        Assert.Equal(New Point(0, 底), 夹.在界面(Function() 窗口.Location))
     End Sub
 
     <Fact>
@@ -519,7 +525,7 @@ Public Class MainWindowTests
                 Next
                 Assert.True(Clock.屏幕.屏幕是否已锁())
             Next
-            Dim 锁屏 As Form = 打开的窗体("锁屏窗口")
+            Dim 锁屏 As Form = 夹.等窗体("锁屏窗口")
             按键(显示, "1") : 按键(显示, "2") : 按键(显示, "Return")
             Assert.Equal("密码错误，请重新输入", 夹.在界面(Function() CType(成员(锁屏, "说明"), Label).Text))
             Assert.True(Clock.屏幕.屏幕是否已锁())
@@ -527,8 +533,8 @@ Public Class MainWindowTests
             Assert.False(Clock.屏幕.屏幕是否已锁())
         Finally
             If Clock.屏幕.屏幕是否已锁() Then 夹.在界面(Sub()
-                                                        CType(成员(打开的窗体("锁屏窗口"), "密码框"), TextBox).Text = "8866"
-                                                        调用(打开的窗体("锁屏窗口"), "密码框_KeyDown", Nothing, New KeyEventArgs(Keys.Enter))
+                                                        CType(成员(夹.打开的窗体("锁屏窗口"), "密码框"), TextBox).Text = "8866"
+                                                        调用(夹.打开的窗体("锁屏窗口"), "密码框_KeyDown", Nothing, New KeyEventArgs(Keys.Enter))
                                                     End Sub)
             XCloseDisplay(显示)
             写("锁屏热键", "0|0|无|")

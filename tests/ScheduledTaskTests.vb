@@ -97,23 +97,9 @@ Public Class ScheduledTaskTests
         Return If(Directory.Exists(日目录), Directory.GetFiles(日目录, "*.jpg"), New String() {})
     End Function
 
-    Private Function 打开的窗体(类型名 As String) As Form
-        Return 夹.在界面(Function() Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.GetType().Name = 类型名 AndAlso Not f.IsDisposed AndAlso f.Visible))
-    End Function
-
-    ''' <summary>等某类窗体（例如模态对话框）出现，最多 10 秒。</summary>
-    Private Function 等窗体(类型名 As String) As Form
-        For 次 As Integer = 1 To 100
-            Dim 窗 As Form = 打开的窗体(类型名)
-            If 窗 IsNot Nothing Then Return 窗
-            Thread.Sleep(100)
-        Next
-        Throw New TimeoutException(类型名)
-    End Function
-
     ''' <summary>回答弹出的 MsgBox。</summary>
     Private Sub 回答(结果 As DialogResult)
-        Dim 框 As Form = 等窗体("MessageBoxForm")
+        Dim 框 As Form = 夹.等窗体("MessageBoxForm")
         Do
             夹.在界面(Sub() 框.DialogResult = 结果)
         Loop Until 等到(Function() 夹.在界面(Function() Not 框.Visible), 1000)
@@ -226,7 +212,7 @@ Public Class ScheduledTaskTests
     <InlineData(1, "注销")>
     Public Sub 关机注销重启_先提醒倒数_到时交给系统(代码 As Integer, 名称 As String)
         执行(代码 & "┃1┃0┃1┃")
-        Dim 提醒 As Form = 打开的窗体("Form")
+        Dim 提醒 As Form = 夹.等窗体("Form")
         Assert.Contains("1 秒后" & 名称, 夹.在界面(Function() 提醒.Controls(0).Text))
         Assert.True(Clock.系统.是否正在播放音效)
         Assert.True(等到(Function() 夹.在界面(Function() 提醒.IsDisposed)))
@@ -308,10 +294,10 @@ Public Class ScheduledTaskTests
                   End Sub)
         Try
             执行("4┃请输入密码┃" & Clock.密法.加密("8866", 888) & "┃┃1┃3┃30┃5┃")
-            Dim 锁屏 As Form = 打开的窗体("锁屏窗口")
+            Dim 锁屏 As Form = 夹.等窗体("锁屏窗口")
             Assert.True(Clock.屏幕.屏幕是否已锁())
             Assert.Equal(5, CType(成员(锁屏, "泡泡"), RectangleF()).Length)
-            Dim 鱼 As Form = 打开的窗体("AnimalShow")
+            Dim 鱼 As Form = 夹.等窗体("AnimalShow")
             Assert.Equal("关闭小丑鱼", 夹.在界面(Function() CType(成员(鱼, "关闭菜单"), ToolStripItem).Text))
             ' 鱼游在锁屏窗口上面：屏幕上鱼身中央是鱼的颜色
             Dim 见到鱼 As Boolean
@@ -347,7 +333,7 @@ Public Class ScheduledTaskTests
         File.WriteAllText(Application.StartupPath & "/数据/日程备忘.bw", Format(Now, "yyyy年MM月dd日") & " 星期一┃交报告" & Chr(8) & "带伞┃" & vbCrLf, GB)
         执行("5┃1┃大钟┃自定义的音频文件┃3┃1┃开会┃5┃1┃1┃7┃") ' 大钟一遍 2.5 秒
         Assert.True(Clock.系统.是否正在播放音效)
-        Dim 弹窗 As Form = 打开的窗体("提醒窗口"), 备忘 As Form = 打开的窗体("日程备忘提醒窗口")
+        Dim 弹窗 As Form = 夹.等窗体("提醒窗口"), 备忘 As Form = 夹.等窗体("日程备忘提醒窗口")
         Assert.Equal("开会", CStr(成员(弹窗, "提示语")))
         Assert.Equal("交报告" & vbCrLf & "带伞", CStr(成员(备忘, "提示语")))
         Assert.InRange(CInt(成员(备忘, "时间")), 5, 7)
@@ -471,7 +457,7 @@ Public Class ScheduledTaskTests
         存任务()
         Dim 定时 As Form = 打开定时任务窗口()
         稍后(Sub() CType(成员(定时, "添加任务按钮"), Button).PerformClick())
-        Dim 编辑 As Form = 等窗体("任务项目设置窗口")
+        Dim 编辑 As Form = 夹.等窗体("任务项目设置窗口")
         Dim 除外 As String = If(Now.DayOfWeek = DayOfWeek.Saturday, "复选框3", "复选框2")
         Dim 时间 As String = 夹.在界面(Function()
                                          成员(编辑, 除外).Checked = True
@@ -480,7 +466,7 @@ Public Class ScheduledTaskTests
                                          Return CStr(成员(编辑, "时间框2").Text)
                                      End Function)
         稍后(Sub() 成员(编辑, "任务框").SelectedIndex = 5)
-        Dim 提醒设置 As Form = 等窗体("提醒设置窗口")
+        Dim 提醒设置 As Form = 夹.等窗体("提醒设置窗口")
         Dim 竖线 As New KeyPressEventArgs("|"c)
         夹.在界面(Sub()
                       调用(成员(提醒设置, "提示文本框").TextBox, "OnKeyPress", 竖线) ' 键入的分隔符会拆坏任务行
@@ -502,9 +488,9 @@ Public Class ScheduledTaskTests
         Assert.Equal({"每天" & 时间 & "执行提醒/喝水"}, 表格文字(定时))
         Assert.True(等到(Function()
                             走一拍()
-                            Return 打开的窗体("提醒窗口") IsNot Nothing
+                            Return 夹.打开的窗体("提醒窗口") IsNot Nothing
                         End Function, 8000))
-        Assert.Equal("该喝水了", CStr(成员(打开的窗体("提醒窗口"), "提示语")))
+        Assert.Equal("该喝水了", CStr(成员(夹.打开的窗体("提醒窗口"), "提示语")))
         夹.在界面(Sub() 定时.Close())
     End Sub
 
@@ -514,11 +500,11 @@ Public Class ScheduledTaskTests
         存任务()
         Dim 定时 As Form = 打开定时任务窗口()
         稍后(Sub() CType(成员(定时, "添加任务按钮"), Button).PerformClick())
-        Dim 编辑 As Form = 等窗体("任务项目设置窗口")
+        Dim 编辑 As Form = 夹.等窗体("任务项目设置窗口")
         Dim 添加 = Sub(单选框 As String, 任务 As Integer, 填写 As Action(Of Form), 对话框 As String, 继续 As DialogResult)
                      夹.在界面(Sub() 成员(编辑, 单选框).Checked = True)
                      稍后(Sub() 成员(编辑, "任务框").SelectedIndex = 任务)
-                     Dim 框 As Form = 等窗体(对话框)
+                     Dim 框 As Form = 夹.等窗体(对话框)
                      夹.在界面(Sub() 填写(框))
                      稍后(Sub() CType(成员(编辑, "确定按钮"), Button).PerformClick())
                      回答(继续)
@@ -539,7 +525,7 @@ Public Class ScheduledTaskTests
                               稍后(Sub() CType(成员(框, "确定按钮"), Button).PerformClick())
                           End Sub, "网址设置窗口", DialogResult.Yes)
         ' 上面回答的是“请输入正确的URL地址”，网址框已清空
-        Dim 网址 As Form = 打开的窗体("网址设置窗口")
+        Dim 网址 As Form = 夹.等窗体("网址设置窗口")
         夹.在界面(Sub()
                       成员(网址, "文本框1").Text = "http://www.abc.com/x"
                       CType(成员(网址, "确定按钮"), Button).PerformClick()
