@@ -327,16 +327,35 @@ Public Class ScheduledTaskTests
         End Try
     End Sub
 
-    ''' <summary>提醒：放音效、弹出提示窗口、震动时钟直到点它、弹出今天的备忘。</summary>
+    ''' <summary>
+    ''' 提醒：放音效、弹出提示窗口、震动时钟直到点它、弹出今天的备忘。Mono 在 Show 里就跑完两个窗口的滑入动画（Shown），
+    ''' 忙的机器上 执行 返回时 5 秒的提示窗口可能已自己关上，所以界面线程上的计时器在动画的 DoEvents 中记下
+    ''' 新开的窗口、那时的剩余秒数和是否在放音效。
+    ''' </summary>
     <Fact>
     Public Sub 提醒_音效弹窗震动和今日备忘()
         File.WriteAllText(Application.StartupPath & "/数据/日程备忘.bw", Format(Now, "yyyy年MM月dd日") & " 星期一┃交报告" & Chr(8) & "带伞┃" & vbCrLf, GB)
+        Dim 见到 As New Dictionary(Of String, Form), 秒数 As New Dictionary(Of String, Integer), 放音 As Boolean
+        Dim 记下 As System.Windows.Forms.Timer = 夹.在界面(Function()
+                                                          Dim 计时 As New System.Windows.Forms.Timer With {.Interval = 50}
+                                                          AddHandler 计时.Tick, Sub()
+                                                                                  For Each 窗 As Form In Application.OpenForms
+                                                                                      Dim 名 As String = 窗.GetType().Name
+                                                                                      If 名.EndsWith("提醒窗口") AndAlso Not 见到.ContainsKey(名) Then
+                                                                                          见到(名) = 窗 : 秒数(名) = CInt(成员(窗, "时间")) : 放音 = Clock.系统.是否正在播放音效
+                                                                                      End If
+                                                                                  Next
+                                                                              End Sub
+                                                          计时.Start()
+                                                          Return 计时
+                                                      End Function)
         执行("5┃1┃大钟┃自定义的音频文件┃3┃1┃开会┃5┃1┃1┃7┃") ' 大钟一遍 2.5 秒
-        Assert.True(Clock.系统.是否正在播放音效)
-        Dim 弹窗 As Form = 夹.等窗体("提醒窗口"), 备忘 As Form = 夹.等窗体("日程备忘提醒窗口")
+        夹.在界面(Sub() 记下.Dispose())
+        Assert.True(放音)
+        Dim 弹窗 As Form = 见到("提醒窗口"), 备忘 As Form = 见到("日程备忘提醒窗口")
         Assert.Equal("开会", CStr(成员(弹窗, "提示语")))
         Assert.Equal("交报告" & vbCrLf & "带伞", CStr(成员(备忘, "提示语")))
-        Assert.InRange(CInt(成员(备忘, "时间")), 5, 7)
+        Assert.InRange(秒数("日程备忘提醒窗口"), 5, 7)
         Dim 震动 As System.Windows.Forms.Timer = CType(成员(窗口, "项目震动时钟"), System.Windows.Forms.Timer)
         Assert.True(夹.在界面(Function() 震动.Enabled))
         夹.在界面(Sub() 调用(窗口, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
