@@ -48,9 +48,7 @@ Public Class FlashClockTests
     Private Shared Sub 关闭()
         ' The settings window first: on closing it hands the tray menu back to Flash窗口.
         For Each 窗口 In Application.OpenForms.OfType(Of 软件设置窗口).ToList : 窗口.Close() : Next
-        ' The tray icon is taken down first: under Mono one that showed a balloon tip would otherwise
-        ' be finalized at exit, after the X connection is gone, and crash the runner.
-        For Each 窗口 In Application.OpenForms.OfType(Of Flash窗口).ToList : 窗口.通知栏提示.Visible = False : 窗口.Close() : Next
+        For Each 窗口 In Application.OpenForms.OfType(Of Flash窗口).ToList : 窗口.Close() : Next
         Application.DoEvents()
     End Sub
 

@@ -118,6 +118,30 @@ Public Class ScheduledTaskTests
         Return True
     End Function
 
+    ''' <summary>记下提醒窗口 所见：窗口、那时的剩余秒数、是否在放音效。只在界面线程上读写。</summary>
+    Private ReadOnly 见到 As New Dictionary(Of String, (窗 As Form, 秒数 As Integer, 放音 As Boolean))
+
+    ''' <summary>
+    ''' 界面线程上的计时器每 50 毫秒把新开的提醒窗口、日程备忘提醒窗口记进 见到：Mono 在 Show 里就跑完它们的
+    ''' 滑入动画（Shown，其间 DoEvents），忙的机器上几秒的提醒窗口在任务返回前就可能已自己关上。
+    ''' </summary>
+    Private Function 记下提醒窗口() As System.Windows.Forms.Timer
+        Return 夹.在界面(Function()
+                          Dim 原有 As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
+                          Dim 计时 As New System.Windows.Forms.Timer With {.Interval = 50}
+                          AddHandler 计时.Tick, Sub()
+                                                  For Each 窗 As Form In Application.OpenForms
+                                                      Dim 名 As String = 窗.GetType().Name
+                                                      If 名.EndsWith("提醒窗口") AndAlso Not 原有.Contains(窗) AndAlso Not 见到.ContainsKey(名) Then
+                                                          见到(名) = (窗, CInt(成员(窗, "时间")), Clock.系统.是否正在播放音效)
+                                                      End If
+                                                  Next
+                                              End Sub
+                          计时.Start()
+                          Return 计时
+                      End Function)
+    End Function
+
 #End Region
 
 #Region "触发条件（项目倒计时）"
@@ -327,35 +351,18 @@ Public Class ScheduledTaskTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' 提醒：放音效、弹出提示窗口、震动时钟直到点它、弹出今天的备忘。Mono 在 Show 里就跑完两个窗口的滑入动画（Shown），
-    ''' 忙的机器上 执行 返回时 5 秒的提示窗口可能已自己关上，所以界面线程上的计时器在动画的 DoEvents 中记下
-    ''' 新开的窗口、那时的剩余秒数和是否在放音效。
-    ''' </summary>
+    ''' <summary>提醒：放音效、弹出提示窗口、震动时钟直到点它、弹出今天的备忘。</summary>
     <Fact>
     Public Sub 提醒_音效弹窗震动和今日备忘()
         File.WriteAllText(Application.StartupPath & "/数据/日程备忘.bw", Format(Now, "yyyy年MM月dd日") & " 星期一┃交报告" & Chr(8) & "带伞┃" & vbCrLf, GB)
-        Dim 见到 As New Dictionary(Of String, Form), 秒数 As New Dictionary(Of String, Integer), 放音 As Boolean
-        Dim 记下 As System.Windows.Forms.Timer = 夹.在界面(Function()
-                                                          Dim 计时 As New System.Windows.Forms.Timer With {.Interval = 50}
-                                                          AddHandler 计时.Tick, Sub()
-                                                                                  For Each 窗 As Form In Application.OpenForms
-                                                                                      Dim 名 As String = 窗.GetType().Name
-                                                                                      If 名.EndsWith("提醒窗口") AndAlso Not 见到.ContainsKey(名) Then
-                                                                                          见到(名) = 窗 : 秒数(名) = CInt(成员(窗, "时间")) : 放音 = Clock.系统.是否正在播放音效
-                                                                                      End If
-                                                                                  Next
-                                                                              End Sub
-                                                          计时.Start()
-                                                          Return 计时
-                                                      End Function)
+        Dim 记下 As System.Windows.Forms.Timer = 记下提醒窗口()
         执行("5┃1┃大钟┃自定义的音频文件┃3┃1┃开会┃5┃1┃1┃7┃") ' 大钟一遍 2.5 秒
         夹.在界面(Sub() 记下.Dispose())
-        Assert.True(放音)
-        Dim 弹窗 As Form = 见到("提醒窗口"), 备忘 As Form = 见到("日程备忘提醒窗口")
+        Dim 弹窗 As Form = 见到("提醒窗口").窗, 备忘 As Form = 见到("日程备忘提醒窗口").窗
+        Assert.True(见到("提醒窗口").放音)
         Assert.Equal("开会", CStr(成员(弹窗, "提示语")))
         Assert.Equal("交报告" & vbCrLf & "带伞", CStr(成员(备忘, "提示语")))
-        Assert.InRange(秒数("日程备忘提醒窗口"), 5, 7)
+        Assert.InRange(见到("日程备忘提醒窗口").秒数, 5, 7)
         Dim 震动 As System.Windows.Forms.Timer = CType(成员(窗口, "项目震动时钟"), System.Windows.Forms.Timer)
         Assert.True(夹.在界面(Function() 震动.Enabled))
         夹.在界面(Sub() 调用(窗口, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
@@ -505,11 +512,13 @@ Public Class ScheduledTaskTests
                                "5┃0┃闹铃┃自定义的音频文件┃10┃1┃该喝水了┃3┃0┃0┃60┃")
         Assert.Equal(应存 & vbCrLf, File.ReadAllText(定时文件, GB))
         Assert.Equal({"每天" & 时间 & "执行提醒/喝水"}, 表格文字(定时))
+        Dim 记下 As System.Windows.Forms.Timer = 记下提醒窗口()
         Assert.True(等到(Function()
                             走一拍()
-                            Return 夹.打开的窗体("提醒窗口") IsNot Nothing
+                            Return 夹.在界面(Function() 见到.ContainsKey("提醒窗口"))
                         End Function, 8000))
-        Assert.Equal("该喝水了", CStr(成员(夹.打开的窗体("提醒窗口"), "提示语")))
+        夹.在界面(Sub() 记下.Dispose())
+        Assert.Equal("该喝水了", CStr(成员(见到("提醒窗口").窗, "提示语")))
         夹.在界面(Sub() 定时.Close())
     End Sub
 

@@ -5,4 +5,6 @@ set -e
 out="${1:?usage: build.sh OUTDIR}"
 here="$(cd "$(dirname "$0")" && pwd)"
 mkdir -p "$out"
-gcc -shared -fPIC -O2 -Wall -Wl,-Bsymbolic -o "$out/libwin32stub.so" "$here"/*.c -lX11 -lXext -lXss -lgdiplus -lpthread
+# -z nodelete: Mono dlcloses the library when the process ends, while the stand-in's own threads (hotkeys,
+# placing windows) may still run in it; unmapped under them, they crashed the process at exit.
+gcc -shared -fPIC -O2 -Wall -Wl,-Bsymbolic -Wl,-z,nodelete -o "$out/libwin32stub.so" "$here"/*.c -lX11 -lXext -lXss -lgdiplus -lpthread
