@@ -26,6 +26,8 @@ csharp -e 'Microsoft.Win32.Registry.LocalMachine.CreateSubKey(@"Software\Microso
 # The runner lies beside the tests, so that Application.StartupPath is the tests' folder.
 packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
 cp -f "$packages"/xunit.runner.console/2.9.3/tools/net48/xunit.* tests/bin/
-xvfb-run -a mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain -parallel none | tee tests/bin/run.log || status=$?
+# -noreset: an X server resets when its last client leaves and refuses connections meanwhile; on a busy machine
+# the runner's first connection fell into that gap ("Could not open display").
+xvfb-run -a -s "-screen 0 1280x1024x24 -noreset" mono tests/bin/xunit.console.exe tests/bin/Tests.dll -noappdomain -parallel none | tee tests/bin/run.log || status=$?
 sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+), Skipped: ([0-9]+).*/echo "$((\1-\2-\3-\4)) passed, $((\2+\3)) failed"/p' tests/bin/run.log | sh
 exit "${status:-0}"
