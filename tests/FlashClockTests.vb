@@ -49,6 +49,9 @@ Public Class FlashClockTests
         ' The settings window first: on closing it hands the tray menu back to Flash窗口.
         For Each 窗口 In Application.OpenForms.OfType(Of 软件设置窗口).ToList : 窗口.Close() : Next
         For Each 窗口 In Application.OpenForms.OfType(Of Flash窗口).ToList : 窗口.Close() : Next
+        ' The library's keep-on-top timer, which Load starts, is stopped too: left running for a thread that
+        ' has ended, it kept a later program thread's message loop from ending at 退出.
+        Clock.窗体.自动置顶(0, False)
         Application.DoEvents()
     End Sub
 
@@ -278,6 +281,28 @@ Public Class FlashClockTests
         Dim 新进程 = 新启动的(工具名 & ".exe", 之前)
         Assert.Single(新进程)
         Process.GetProcessById(新进程(0)).Kill()
+    End Sub
+
+    ''' <summary>退出: the program's entry (My.Application, main form Flash窗口) returns, and the tray icon is taken down.</summary>
+    <Fact>
+    Public Sub 退出结束程序并收起托盘图标()
+        Dim 窗口 As Flash窗口 = Nothing, 收起 As Boolean
+        Dim 就绪 As New Threading.ManualResetEvent(False)
+        Dim 线程 As New Threading.Thread(Sub()
+                                           窗口 = 默认窗口()   ' the instance that the entry takes as its main form
+                                           AddHandler 窗口.通知栏提示.Disposed, Sub() 收起 = True
+                                           窗口.Show()
+                                           就绪.Set()
+                                           GetType(Flash窗口).Assembly.EntryPoint.Invoke(Nothing, {New String() {}})
+                                       End Sub)
+        线程.SetApartmentState(Threading.ApartmentState.STA)
+        线程.IsBackground = True
+        线程.Start()
+        Assert.True(就绪.WaitOne(60000))
+        窗口.BeginInvoke(New Action(Sub() 窗口.退出.PerformClick()))
+        Assert.True(线程.Join(10000))
+        Assert.True(窗口.IsDisposed)
+        Assert.True(收起)
     End Sub
 
     ''' <summary>The main program is looked for in the folder above (here tests\); a small tool stands in for it.</summary>

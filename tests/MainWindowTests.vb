@@ -546,15 +546,16 @@ Public Class MainWindowTests
 
 End Class
 
-''' <summary>退出：程序的入口（My.Application 以主窗口为主窗体运行消息循环）在点了菜单“退出”后返回。</summary>
+''' <summary>退出：程序的入口（My.Application 以主窗口为主窗体运行消息循环）在点了菜单“退出”后返回，托盘图标随之收起。</summary>
 Public Class ExitTests
     <Fact>
-    Public Sub 退出_程序的消息循环结束()
-        Dim 窗口 As ZalreVia.主窗口 = Nothing
+    Public Sub 退出_程序的消息循环结束_托盘图标收起()
+        Dim 窗口 As ZalreVia.主窗口 = Nothing, 收起 As Boolean
         Dim 就绪 As New ManualResetEvent(False)
         Dim 线程 As New Thread(Sub()
                                  ' 程序的入口拿这个默认实例作主窗体
                                  窗口 = CType(默认窗体("主窗口"), ZalreVia.主窗口)
+                                 AddHandler CType(成员(窗口, "通知栏提示"), NotifyIcon).Disposed, Sub() 收起 = True
                                  窗口.Show()
                                  CType(成员(窗口, "TQ_Thread"), Thread)?.Join(30000)
                                  就绪.Set()
@@ -567,5 +568,6 @@ Public Class ExitTests
         窗口.BeginInvoke(New Action(Sub() CType(成员(窗口, "退出"), ToolStripItem).PerformClick()))
         Assert.True(线程.Join(10000))
         Assert.True(窗口.IsDisposed)
+        Assert.True(收起)
     End Sub
 End Class
