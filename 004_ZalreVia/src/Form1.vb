@@ -187,7 +187,7 @@ Partial Public Class 主窗口
 
         rja = Split(程序.读INI("系统配置", "锁屏热键", , 配置文件路径), "|")(0)
         rjb = Split(程序.读INI("系统配置", "锁屏热键", , 配置文件路径), "|")(1)
-        If RegisterHotKey(Handle.ToInt32, 0, rja, rjb) = 0 Then
+        If RegisterHotKey(Handle.ToInt32, 0, rja, rjb) <> 0 Then
             热键是否注册成功 = True  ' 窗体 或 程序 是否成功注册锁屏热键
         Else
             热键是否注册成功 = False
@@ -299,7 +299,7 @@ Partial Public Class 主窗口
                 节日提示 = ""
                 Dim 公历节日, 农历节日, 星期节日 As String
                 公历节日 = 节日相关.获取公历节日(Now.Year, Now.Month, Now.Day)
-                农历节日 = 节日相关.获取农历节日(Now.Year, 农历日期)
+                农历节日 = 节日相关.获取农历节日(Now.Year, AA(0) & AA(1))
                 星期节日 = 节日相关.获取星期节日(Now.Year, Now.Month, Now.Day)
                 If 农历节日 <> "" Then 节日提示 = 节日提示 & 农历节日 & " "
                 If 星期节日 <> "" Then 节日提示 = 节日提示 & 星期节日 & " "
@@ -348,7 +348,7 @@ Partial Public Class 主窗口
 
     Private Sub 工具提示()
 
-        Dim jcs As Integer = CInt(Environment.TickCount \ 1000)
+        Dim jcs As Integer = CInt((Environment.TickCount And &HFFFFFFFFL) \ 1000)
         Dim xst As Integer = CInt(Fix(jcs / 3600))
         Dim xsf As Integer = CInt(Fix((jcs - xst * 3600) / 60))
         Dim xss As Integer = jcs Mod (60)
