@@ -349,7 +349,7 @@ Partial Public Class 主窗口
             震动序号 = 1
         End If
 
-        ' This keeps the final position non-negative and within the limits computed from 屏幕宽度 and
+        ' This keeps the final position non-negative and within the limits computed from the screen size and
         ' the window size.
         If 停止 Then
             Dim l As Integer = Me.Location.X
@@ -357,7 +357,7 @@ Partial Public Class 主窗口
             If l < 0 Then l = 0
             If m < 0 Then m = 0
             If l > (屏幕宽度 - Me.Width) Then l = 屏幕宽度 - Me.Width
-            If m > (屏幕宽度 - Me.Height) Then m = 屏幕宽度 - Me.Height
+            If m > (屏幕高度 - Me.Height) Then m = 屏幕高度 - Me.Height
             Me.Location = New Point(l, m)
             停止 = False
         End If
@@ -395,7 +395,7 @@ Partial Public Class 主窗口
             If l < 0 Then l = 0
             If m < 0 Then m = 0
             If l > (屏幕宽度 - Me.Width) Then l = 屏幕宽度 - Me.Width
-            If m > (屏幕宽度 - Me.Height) Then m = 屏幕宽度 - Me.Height
+            If m > (屏幕高度 - Me.Height) Then m = 屏幕高度 - Me.Height
             Me.Location = New Point(l, m)
             停止 = False
         End If
