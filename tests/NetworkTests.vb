@@ -151,16 +151,16 @@ Public Class NetworkTests
         Dim 数据 As String = Path.Combine(Application.StartupPath, "不存在的天气数据.txt")
         Dim 服务器 As Process = Nothing
         Try
-            For Each 情形 As String In {"服务器不在", "页面缺失"}
+            For Each 情形 As String In {"服务器不在", "页面缺失", "没有天气地址"}
                 If 情形 = "页面缺失" Then 服务器 = 启动服务器("weather " & 端口 & " """ & 数据 & """")
-                写("天气地址信息", 城市 & 端口 & "/weather1d/101010100.shtml|")
+                写("天气地址信息", If(情形 = "没有天气地址", "", 城市 & 端口 & "/weather1d/101010100.shtml|"))
                 写("现在天气实况", 实况)
                 写("最近三日天气", 三日)
                 在界面线程(Sub()
                           CType(默认窗体("主窗口"), ZalreVia.主窗口).获取天气信息()
                           Assert.False(天气成功(), 情形)
                           Dim 面板 As Form = 默认窗体("万年历窗口")
-                          Assert.Equal("北京>城区", 控件(面板, "城市标签").Text)
+                          If 情形 <> "没有天气地址" Then Assert.Equal("北京>城区", 控件(面板, "城市标签").Text)
                           Assert.Equal("获取天气信息失败", 控件(面板, "风力标签").Text)
                       End Sub)
                 Assert.Equal(实况, 读("现在天气实况"))

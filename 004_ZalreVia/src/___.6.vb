@@ -14,24 +14,26 @@ Partial Public Class 主窗口
     ''' </summary>
     Public Sub 获取天气信息()
         '更新天气信息
-        城市信息 = 读INI("系统配置", "天气地址信息", "", 配置文件路径)
-        天气地址 = Split(城市信息, "|")(6)
-        三天气地址 = 天气地址.Replace("1d/", "/")
         ' Any download or parse error lands in Catch. There the flag is cleared and only the city
         ' and wind labels change, so the saved weather keys keep their last good values.
         Try
+            城市信息 = 读INI("系统配置", "天气地址信息", "", 配置文件路径)
+            天气地址 = Split(城市信息, "|")(6)
+            三天气地址 = 天气地址.Replace("1d/", "/")
             '以下是获得天气实况天气分信息、最近几天天气信息
             Dim oWebRequest = New WebClient  '实时天气
             Dim bySource As Byte()
 
             Dim sSource1 As String
             bySource = oWebRequest.DownloadData(天气地址)  '获取当前时间温度信息
+            oWebRequest.Dispose()
             sSource1 = Encoding.UTF8.GetString(bySource)
 
             Dim oWebRequest3 = New WebClient  '预报天气
             Dim bySource3 As Byte()
             Dim sSource3 As String
-            bySource3 = oWebRequest.DownloadData(三天气地址)  '获取最近几天天气信息
+            bySource3 = oWebRequest3.DownloadData(三天气地址)  '获取最近几天天气信息
+            oWebRequest3.Dispose()
             sSource3 = Encoding.UTF8.GetString(bySource3)
 
             '以下是获得当前实况天气信息
@@ -322,7 +324,8 @@ Partial Public Class 主窗口
         Catch ex As Exception
             获取天气信息是否成功 = False
             '获取城市信息
-            万年历窗口.城市标签.Text = Split(城市信息, "|")(1) & ">" & Split(城市信息, "|")(2)
+            Dim 城市字段 As String() = Split(城市信息, "|")
+            If 城市字段.Length > 2 Then 万年历窗口.城市标签.Text = 城市字段(1) & ">" & 城市字段(2)
             万年历窗口.风力标签.Text = "获取天气信息失败"
             万年历窗口.今天天气标签.Refresh()
             万年历窗口.明天天气标签.Refresh()
