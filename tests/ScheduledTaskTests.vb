@@ -203,7 +203,7 @@ Public Class ScheduledTaskTests
     <Fact>
     Public Sub 每次间隔N秒_拍数是N的倍数时执行()
         Dim 目录 As String = Nothing
-        存任务(行(秒数条件(7, 5), 截图任务(目录)))
+        存任务(行("0┃坏的┃┃不是日期┃┃", "11┃┃"), 行(秒数条件(7, 5), 截图任务(目录)))    ' 前面坏了一行，后面的照样执行
         窗口.间隔时间 = 3
         走一拍()
         Assert.Empty(截图文件(目录))

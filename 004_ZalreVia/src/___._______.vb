@@ -9,7 +9,7 @@ Partial Public Class 主窗口
     ''' saved entry.
     ''' </summary>
     Private Sub 项目倒计时()
-        ' Any malformed entry throws here, which silently skips every later entry for this tick.
+        ' A malformed entry throws inside the loop and is skipped; later entries still run.
         Try
             间隔时间 += 1
             开始时间 += 1
@@ -18,6 +18,7 @@ Partial Public Class 主窗口
                 执行定时任务(开始等待全称)
             End If
             For i = 0 To UBound(项目全称)
+                Try
                 If 项目全称(i) <> "" Then
                     Select Case Split(项目全称(i), "┃")(0)
                         Case 0  '单次定时
@@ -98,6 +99,8 @@ Partial Public Class 主窗口
                             End If
                     End Select
                 End If
+                Catch
+                End Try
                 ' Lets the form process messages between entries.
                 Application.DoEvents()
             Next
