@@ -39,10 +39,11 @@ Public Class 关于窗口
             _bmpText = ImageFromText("京鼎石英钟 v" & Strings.Left(My.Application.Info.Version.ToString, 3), f, Color.Blue, Color.Yellow)
         End Using
 
-        Dim bmp As Bitmap = New Bitmap(My.Resources.Resource1.关于)
+        Using res As Image = My.Resources.Resource1.关于, bmp As Bitmap = New Bitmap(res)
 
-        ' Cloned to 24bpp so each pixel is exactly 3 bytes, matching the nX * 3 indexing.
-        m_bmp = bmp.Clone(New Rectangle(0, 0, bmp.Width, bmp.Height), Imaging.PixelFormat.Format24bppRgb)
+            ' Cloned to 24bpp so each pixel is exactly 3 bytes, matching the nX * 3 indexing.
+            m_bmp = bmp.Clone(New Rectangle(0, 0, bmp.Width, bmp.Height), Imaging.PixelFormat.Format24bppRgb)
+        End Using
         Me.BackgroundImage = m_bmp
 
         ' 获取颜色数据
