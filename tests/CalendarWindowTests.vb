@@ -359,6 +359,8 @@ Public Class CalendarWindowTests
     Public Sub 天气城市_选省市县_写入天气地址信息_面板换城市()
         Dim 切换 As Control = 界面(Function() CType(成员(历, "切换标签"), Control))
         Dim 城 As Form = 模态("天气城市设置窗口", Sub() 调用(切换, "OnClick", 鼠标(5, 5)))
+        界面(Sub() CType(成员(城, "省份框"), ComboBox).SelectedIndex = 4)
+        Assert.Equal("沈阳", 界面(Function() CStr(CType(成员(城, "城市框"), ComboBox).Items(0))))   ' 辽宁的城市从沈阳起，吉林的到白山止
         界面(Sub()
                CType(成员(城, "省份框"), ComboBox).SelectedIndex = 5
                CType(成员(城, "城市框"), ComboBox).SelectedIndex = 1

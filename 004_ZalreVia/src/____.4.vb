@@ -391,7 +391,7 @@ Partial Public Class 天气城市设置窗口
     ''' cities, and 台湾 (p = 29) spans 345 to 347. Adding or removing a city shifts every later value
     ''' here by one.
     ''' </summary>
-    Dim 市索引() As Integer = {0, 4, 6, 19, 29, 41, 53, 64, 75, 85, 102, 118, 125, 133, 146, 151, 169, 182, 199, 210, _
+    Dim 市索引() As Integer = {0, 4, 6, 19, 28, 41, 53, 64, 75, 85, 102, 118, 125, 133, 146, 151, 169, 182, 199, 210, _
                         227, 236, 247, 262, 271, 292, 313, 329, 343, 345, 348}
     ''' <summary>
     ''' One start offset into TQ_区县 per group, with no closing total at the end. The first six
