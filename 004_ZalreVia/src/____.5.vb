@@ -17,7 +17,9 @@ Public Class 提醒窗口
 
     Private Sub 提醒窗口_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         GC.Collect()
+        Dim 背景 As Image = Me.BackgroundImage
         Me.BackgroundImage = Nothing
+        If 背景 IsNot Nothing Then 背景.Dispose()
         Me.Dispose()
     End Sub
 
