@@ -144,8 +144,8 @@ Public Class 校时窗口
             Clock.系统.语音朗读("，。本机时间已被校正。")
             MsgBox("本机时间已被校正。", MsgBoxStyle.Information, "校时结果")
         Else
-            校时线程 = New Thread(New ThreadStart(AddressOf 获取网络时间))
-            If Not 校时线程.IsAlive Then
+            If 校时线程 Is Nothing OrElse Not 校时线程.IsAlive Then
+                校时线程 = New Thread(New ThreadStart(AddressOf 获取网络时间))
                 校时线程.Start()
             End If
         End If
@@ -204,6 +204,7 @@ Public Class 校时窗口
             '加上时区偏移
             DataStandardTime = DataStandardTime.AddMinutes(时区偏移量(时区框.Text))
         Catch ex As Exception
+            TcpC.Close()
             '可以换一个服务器重试
         End Try
     End Function
@@ -346,8 +347,9 @@ Public Class 校时窗口
         Dim g As Graphics
         g = e.Graphics
         If 时区标签是否绘制 Then
-            Dim 图刷 As New SolidBrush(Color.FromArgb(64, 128, 128, 128))
-            g.FillRectangle(图刷, 0, 0, 90, 16)
+            Using 图刷 As New SolidBrush(Color.FromArgb(64, 128, 128, 128))
+                g.FillRectangle(图刷, 0, 0, 90, 16)
+            End Using
         End If
     End Sub
 End Class
