@@ -121,9 +121,9 @@ Partial Public Class 万年历窗口
         Dim 时的位置 As Integer = 显示四行.IndexOf("时")
         Dim 月的位置 As Integer = 显示四行.IndexOf("月")
         Dim 第一行 As String = Mid(显示四行, 1, 13)
-        Dim 第二行 As String = Mid(显示四行, 13, 13)
+        Dim 第二行 As String = Mid(显示四行, 14, 13)
         Dim 第三行 As String = Mid(显示四行, 27, 月的位置 - 27 + 1)
-        Dim 第四行 As String = Mid(显示四行, 月的位置, 显示四行.Length - 月的位置 + 1)
+        Dim 第四行 As String = Mid(显示四行, 月的位置 + 1, 显示四行.Length - 月的位置)
         真平太阳时标签.Text = 第一行 & "    " & 第二行 & 第三行 & "  " & 第四行
         切换标签.Refresh()
         今天天气标签.Refresh()
