@@ -22,6 +22,10 @@ Partial Public Class 万年历窗口
         ' Every failure in this handler ends the paint silently with whatever has been drawn
         ' so far and leaves the labels below as they were. Examples are a config string with
         ' too few "|" fields, a non-numeric year or month box, or a 号数 outside the month.
+        Dim 提示画笔 As Pen = Nothing
+        Dim 白画笔 As Pen = Nothing
+        Dim 底色1 As SolidBrush = Nothing
+        Dim 底色2 As SolidBrush = Nothing
         Try
             ' The 显示数据 setting is split on "|". Fields 1 to 5 are the five display switches,
             ' so the string needs at least six fields; field 0 is not read here.
@@ -35,19 +39,25 @@ Partial Public Class 万年历窗口
             ' text, solar-holiday text, solar-term text, background numerals, weekend text.
             Dim str日历颜色 As String = 读INI("系统配置", "日历颜色", "", 配置文件路径)
             Dim G As Graphics = e.Graphics
-            Dim 提示画笔 As New Pen(Color.Blue, 2)
-            Dim 白画笔 As New Pen(Color.FromArgb(128, 128, 128), 1)
+            提示画笔 = New Pen(Color.Blue, 2)
+            白画笔 = New Pen(Color.FromArgb(128, 128, 128), 1)
             G.SmoothingMode = Drawing2D.SmoothingMode.Default
             G.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             ' Alpha 80 and 40 out of 255 give translucent white layers, so whatever is painted
             ' behind the panel shows through. The 30-pixel header strip gets the fainter one.
-            Dim 底色1 As New SolidBrush(Color.FromArgb(80, 255, 255, 255)) '透明白
-            Dim 底色2 As New SolidBrush(Color.FromArgb(40, 255, 255, 255)) '透明白
+            底色1 = New SolidBrush(Color.FromArgb(80, 255, 255, 255)) '透明白
+            底色2 = New SolidBrush(Color.FromArgb(40, 255, 255, 255)) '透明白
+            If 工作日颜色 IsNot Nothing Then 工作日颜色.Dispose()
             工作日颜色 = New SolidBrush(颜色值转颜色(Split(str日历颜色, "|")(0))) '文字  工作日
+            If 农历颜色 IsNot Nothing Then 农历颜色.Dispose()
             农历颜色 = New SolidBrush(颜色值转颜色(Split(str日历颜色, "|")(1))) '换行文字农历
+            If 阳历节日颜色 IsNot Nothing Then 阳历节日颜色.Dispose()
             阳历节日颜色 = New SolidBrush(颜色值转颜色(Split(str日历颜色, "|")(2))) '公历节日文字
+            If 节气颜色 IsNot Nothing Then 节气颜色.Dispose()
             节气颜色 = New SolidBrush(颜色值转颜色(Split(str日历颜色, "|")(3))) '节气文字
+            If 背景笔色 IsNot Nothing Then 背景笔色.Dispose()
             背景笔色 = New SolidBrush(Color.FromArgb(80, 颜色值转颜色(Split(str日历颜色, "|")(4))))
+            If 周末颜色 IsNot Nothing Then 周末颜色.Dispose()
             周末颜色 = New SolidBrush(颜色值转颜色(Split(str日历颜色, "|")(5))) '文字 周末
             节日标签.ForeColor = 颜色值转颜色(Split(str日历颜色, "|")(2))
             ' rect1 holds x positions and rect2 y positions for the current cell; only indices
@@ -151,7 +161,7 @@ Partial Public Class 万年历窗口
                                                 ' October 1582 skips ten days at the Gregorian
                                                 ' reform, so from the fifth cell on the printed day
                                                 ' is the count plus 10. Cell 5 shows 15.
-                                                If 年.Text = "1582" And 月.Text = "10" And i > 4 Then
+                                                If 年.Text = "1582" And t = 10 And i > 4 Then
                                                     格利高公历偏移 = 10
                                                 Else
                                                     格利高公历偏移 = 0
@@ -170,7 +180,7 @@ Partial Public Class 万年历窗口
                                                     G.DrawString(lb1, New Font("微软雅黑", 5), 农历颜色, rect1(2), rect2(2))
                                                 End If
                                             Else
-                                                If 年.Text = "1582" And 月.Text = "10" And i > 4 Then
+                                                If 年.Text = "1582" And t = 10 And i > 4 Then
                                                     格利高公历偏移 = 10
                                                 End If
                                                 If i < 10 Then
@@ -198,7 +208,7 @@ Partial Public Class 万年历窗口
                                         rect1(2) = 5 + 19 * d1 + s2 * 140
                                         rect2(2) = 45 + 19 * d2 + t2 * 120
                                         If d1 > 0 AndAlso d1 < 6 Then
-                                            If 年.Text = "1582" And 月.Text = "10" And i > 4 Then
+                                            If 年.Text = "1582" And t = 10 And i > 4 Then
                                                 格利高公历偏移 = 10
                                             Else
                                                 格利高公历偏移 = 0
@@ -212,7 +222,7 @@ Partial Public Class 万年历窗口
                                                 G.DrawString(lb1, New Font("微软雅黑", 5), 农历颜色, rect1(2), rect2(2))
                                             End If
                                         Else
-                                            If 年.Text = "1582" And 月.Text = "10" And i > 4 Then
+                                            If 年.Text = "1582" And t = 10 And i > 4 Then
                                                 格利高公历偏移 = 10
                                             End If
                                             If i < 10 Then
@@ -828,6 +838,11 @@ Partial Public Class 万年历窗口
             End If
         Catch ex As Exception
 
+        Finally
+            If 提示画笔 IsNot Nothing Then 提示画笔.Dispose()
+            If 白画笔 IsNot Nothing Then 白画笔.Dispose()
+            If 底色1 IsNot Nothing Then 底色1.Dispose()
+            If 底色2 IsNot Nothing Then 底色2.Dispose()
         End Try
     End Sub
 
