@@ -315,13 +315,13 @@ Partial Public Class 万年历窗口
 
             Dim s3, s4, s5, s6 As String
             ' These fixed offsets depend on the exact layout of smc.toText(1). Mid is 1-based
-            ' while IndexOf is 0-based, so p5 used as a Mid start lands one character before "月".
+            ' while IndexOf is 0-based, so "月" is at Mid position p5 + 1.
             ' If the layout changes, Mid throws and the catch leaves the label showing its
             ' previous text.
             s3 = Mid(Tstr1, 1, 13)
-            s4 = Mid(Tstr1, 13, 13)
+            s4 = Mid(Tstr1, 14, 13)
             s5 = Mid(Tstr1, 27, p5 - 27 + 1)
-            s6 = Mid(Tstr1, p5, Tstr1.Length - p5 + 1)
+            s6 = Mid(Tstr1, p5 + 1, Tstr1.Length - p5)
             Dim 放 As String = s3 & "    " & s4 & s5 & "  " & s6
             真平太阳时标签.Text = 放
         Catch ex As Exception
@@ -334,6 +334,7 @@ Partial Public Class 万年历窗口
             Dim 温度, 最近三日天气信息, 天气文字 As String, 温度数字 As Integer
             最近三日天气信息 = 读INI("系统配置", "最近三日天气", "", 配置文件路径)
             温度 = Split(最近三日天气信息, "|")(1)
+            If 今天图片 IsNot Nothing Then 今天图片.Dispose()
             今天图片 = New Bitmap(GetEmbeddedResource("ZalreVia." & Split(最近三日天气信息, "|")(3)))
             天气文字 = Split(最近三日天气信息, "|")(1)
             温度数字 = IIf(天气文字.Length > 8, 1, 7)
@@ -341,14 +342,19 @@ Partial Public Class 万年历窗口
             g.SmoothingMode = SmoothingMode.AntiAlias '设置消除锯齿
             g.SmoothingMode = SmoothingMode.HighQuality '设置图形的呈现质量为高
             g.TextRenderingHint = TextRenderingHint.AntiAlias  '设置文字的绘制呈现为抗锯齿
-            g.DrawString(温度, New Font("微软雅黑", 9, FontStyle.Regular), 温度颜色, 温度数字, 22)
+            Using 字体 As New Font("微软雅黑", 9, FontStyle.Regular)
+                g.DrawString(温度, 字体, 温度颜色, 温度数字, 22)
+            End Using
             g.DrawImage(今天图片, 18, 43, 40, 30)
 
             If 今天标签是否绘制 = True Then
                 ' A white fill at alpha 32 plus a blue border marks the hovered label.
                 Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
                 g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                mySolidBrush.Dispose()
+                Using 边框笔 As New Pen(Color.DodgerBlue)
+                    e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                End Using
             End If
         End If
     End Sub
@@ -357,6 +363,7 @@ Partial Public Class 万年历窗口
             Dim 温度, 最近三日天气信息, 天气文字 As String, 温度数字 As Integer
             最近三日天气信息 = 读INI("系统配置", "最近三日天气", "", 配置文件路径)
             温度 = Split(最近三日天气信息, "|")(6)
+            If 明天图片 IsNot Nothing Then 明天图片.Dispose()
             明天图片 = New Bitmap(GetEmbeddedResource("ZalreVia." & Split(最近三日天气信息, "|")(8)))
             天气文字 = Split(最近三日天气信息, "|")(6)
             温度数字 = IIf(天气文字.Length > 8, 1, 7)
@@ -364,13 +371,18 @@ Partial Public Class 万年历窗口
             g.SmoothingMode = SmoothingMode.AntiAlias '设置消除锯齿
             g.SmoothingMode = SmoothingMode.HighQuality '设置图形的呈现质量为高
             g.TextRenderingHint = TextRenderingHint.AntiAlias  '设置文字的绘制呈现为抗锯齿
-            g.DrawString(温度, New Font("微软雅黑", 9, FontStyle.Regular), 温度颜色, 温度数字, 22)
+            Using 字体 As New Font("微软雅黑", 9, FontStyle.Regular)
+                g.DrawString(温度, 字体, 温度颜色, 温度数字, 22)
+            End Using
             g.DrawImage(明天图片, 18, 43, 40, 30)
 
             If 明天标签是否绘制 = True Then
                 Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
                 g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                mySolidBrush.Dispose()
+                Using 边框笔 As New Pen(Color.DodgerBlue)
+                    e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                End Using
             End If
         End If
     End Sub
@@ -379,6 +391,7 @@ Partial Public Class 万年历窗口
         If 获取天气信息是否成功 = True Then
             Dim 最近三日天气信息, 天气文字 As String, 温度数字 As Integer
             最近三日天气信息 = 读INI("系统配置", "最近三日天气", "", 配置文件路径)
+            If 后天图片 IsNot Nothing Then 后天图片.Dispose()
             后天图片 = New Bitmap(GetEmbeddedResource("ZalreVia." & Split(最近三日天气信息, "|")(13)))
             天气文字 = Split(最近三日天气信息, "|")(11)
             温度数字 = IIf(天气文字.Length > 8, 1, 7)
@@ -386,13 +399,18 @@ Partial Public Class 万年历窗口
             g.SmoothingMode = SmoothingMode.AntiAlias '设置消除锯齿
             g.SmoothingMode = SmoothingMode.HighQuality '设置图形的呈现质量为高
             g.TextRenderingHint = TextRenderingHint.AntiAlias  '设置文字的绘制呈现为抗锯齿
-            g.DrawString(天气文字, New Font("微软雅黑", 9, FontStyle.Regular), 温度颜色, 温度数字, 22)
+            Using 字体 As New Font("微软雅黑", 9, FontStyle.Regular)
+                g.DrawString(天气文字, 字体, 温度颜色, 温度数字, 22)
+            End Using
             g.DrawImage(后天图片, 18, 43, 40, 30)
 
             If 后天标签是否绘制 = True Then
                 Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
                 g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                mySolidBrush.Dispose()
+                Using 边框笔 As New Pen(Color.DodgerBlue)
+                    e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                End Using
             End If
         End If
     End Sub
