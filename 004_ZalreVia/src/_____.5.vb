@@ -87,10 +87,11 @@ Partial Public Class 万年历窗口
         End Select
     End Sub
     Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
-        If 放大镜标签.ClientRectangle.Contains(e.X, e.Y) Then
+        If Me.RectangleToClient(放大镜标签.RectangleToScreen(放大镜标签.ClientRectangle)).Contains(e.X, e.Y) Then
             Me.Cursor = Cursors.Default
             Return
         End If
+        MyBase.OnMouseMove(e)
     End Sub
     Private Sub 放大镜标签_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles 放大镜标签.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
@@ -111,9 +112,12 @@ Partial Public Class 万年历窗口
             ' Alpha 32 of 255 gives a faint white highlight over the 30 by 27 icon area.
             Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
             g.FillRectangle(mySolidBrush, 0, 0, 30, 27)
+            mySolidBrush.Dispose()
             ' Width and height are reduced by one so the right and bottom edges stay inside the
             ' area drawn.
-            e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+            Using borderPen As New Pen(Color.DodgerBlue)
+                e.Graphics.DrawRectangle(borderPen, 0, 0, 放大镜标签.ClientSize.Width - 1, 放大镜标签.ClientSize.Height - 1)
+            End Using
         End If
     End Sub
     Private Sub 设置按钮_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 设置按钮.Click
@@ -140,7 +144,9 @@ Partial Public Class 万年历窗口
             g.TextRenderingHint = Drawing.Text.TextRenderingHint.AntiAlias
             ' Only the text before the first "|" is drawn, e.g. "a|b" gives "a"; an empty value
             ' draws nothing.
-            g.DrawString(Split(实时温度, "|")(0), New Drawing.Font("微软雅黑", 21.75!, FontStyle.Regular), 温度颜色, 2.0F, 0.0F)
+            Using 温度字体 As New Drawing.Font("微软雅黑", 21.75!, FontStyle.Regular)
+                g.DrawString(Split(实时温度, "|")(0), 温度字体, 温度颜色, 2.0F, 0.0F)
+            End Using
 
         End If
     End Sub
@@ -191,12 +197,12 @@ Partial Public Class 万年历窗口
         End If
         ' dy is the step in years, e.g. -1 goes back one year.
         t += dy
-        年.Text = LunarHelper.Ayear2year(t)
         ' -4712 is the earliest year this almanac view accepts.
         If t < -4712 Then
             MessageBox.Show("到底了")
             Return
         End If
+        年.Text = LunarHelper.Ayear2year(t)
         MsgBox(lun.nianLiHTML(t) & vbCrLf & lun.nianLi2HTML(t))
     End Sub
 
