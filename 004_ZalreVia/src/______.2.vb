@@ -36,8 +36,12 @@ Partial Public Class 截图设置窗口
             任务项目设置窗口.任务框.SelectedIndex = 0
         End If
         GC.Collect()
+        Dim 旧背景图片 As Image = Me.BackgroundImage
         Me.BackgroundImage = Nothing
+        If 旧背景图片 IsNot Nothing Then 旧背景图片.Dispose()
         Dispose()
+        下划线字体.Dispose()
+        常规字体.Dispose()
     End Sub
 
 
@@ -92,15 +96,17 @@ Partial Public Class 截图设置窗口
     End Sub
 
     Dim 保存标签是否绘制 As Boolean
+    Dim 下划线字体 As New Font("微软雅黑", 9, FontStyle.Underline)
+    Dim 常规字体 As New Font("微软雅黑", 9, FontStyle.Regular)
     Private Sub 标签2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 标签2.MouseEnter
-        标签2.Font = New Font("微软雅黑", 9, FontStyle.Underline)
+        标签2.Font = 下划线字体
         保存标签是否绘制 = True
         标签2.Refresh()
     End Sub
 
 
     Private Sub 标签2_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 标签2.MouseLeave
-        标签2.Font = New Font("微软雅黑", 9, FontStyle.Regular)
+        标签2.Font = 常规字体
         保存标签是否绘制 = False
         标签2.Refresh()
     End Sub
@@ -109,8 +115,9 @@ Partial Public Class 截图设置窗口
         Dim g As Graphics = e.Graphics
 
         If 保存标签是否绘制 Then
-            Dim brush As New SolidBrush(Color.FromArgb(64, 128, 128, 128))
-            g.FillRectangle(brush, 0, 0, 78, 16)
+            Using brush As New SolidBrush(Color.FromArgb(64, 128, 128, 128))
+                g.FillRectangle(brush, 0, 0, 78, 16)
+            End Using
         End If
     End Sub
 
