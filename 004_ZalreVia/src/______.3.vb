@@ -172,9 +172,10 @@ Public Class 提醒设置窗口
             .SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             .SmoothingMode = Drawing2D.SmoothingMode.HighQuality
             If 标签6是否绘制 Then
-                Dim brush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
-                .FillRectangle(brush, 0, 0, 27, 23)
-                e.Graphics.DrawRectangle(New Pen(Color.DodgerBlue), e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                Using brush As New SolidBrush(Color.FromArgb(32, 255, 255, 255)), pen As New Pen(Color.DodgerBlue)
+                    .FillRectangle(brush, 0, 0, 27, 23)
+                    e.Graphics.DrawRectangle(pen, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
+                End Using
             End If
         End With
     End Sub
