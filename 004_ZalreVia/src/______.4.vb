@@ -276,12 +276,12 @@ Public Class 添加节日窗口
             End If
 
             万年历窗口.Panel2.Refresh()
-            ' Reached only when no exception occurred. Any failure is swallowed and the dialog
+            ' Reached only when no exception occurred. Any failure is reported and the dialog
             ' stays open.
             Me.Close()
 
         Catch ex As Exception
-
+            MsgBox("保存节日失败：" & ex.Message, vbCritical, "添加失败")
         End Try
 
     End Sub
