@@ -6,6 +6,7 @@ Public Class 网址设置窗口
         ' With no task data set, the task choice falls back to the first item.
         If 任务项目设置窗口.任务数据文本框.Text = "" Then 任务项目设置窗口.任务框.SelectedIndex = 0
         GC.Collect()
+        If Me.BackgroundImage IsNot Nothing Then Me.BackgroundImage.Dispose()
         Me.BackgroundImage = Nothing
         Dispose()
     End Sub
@@ -51,8 +52,8 @@ Public Class 网址设置窗口
     ''' </summary> 
     Public Shared Function 是否网址(ByVal strTmp As String) As Boolean
         Try
-            Dim r As Regex = New Regex("(?<![\w@]+)((http|https)://)?(www.)?[a-z0-9\.]+(\.(com|net|cn|com\.cn|com\.net|net\.cn))(/[^\s\n]*)?")
-            ' Unanchored: a match anywhere counts, so "see abc.com now" passes.
+            Dim r As Regex = New Regex("^(?<![\w@]+)((http|https)://)?(www.)?[a-z0-9\.\-]+(\.(com|net|cn|com\.cn|com\.net|net\.cn))(/[^\s\n]*)?$")
+            ' Anchored: the whole text must match, so "see abc.com now" fails.
             Return r.IsMatch(strTmp)
         Catch ex As Exception
             ' Nothing input throws inside IsMatch and lands here as False.
