@@ -35,7 +35,7 @@ Public Class 锁屏设置窗口
         Me.单选框2.ForeColor = 窗口文字颜色
         Me.单选框3.ForeColor = 窗口文字颜色
 
-        If 设置窗口是否打开 Then
+        If 设置窗口是否打开 AndAlso 读INI("系统配置", "锁屏设置", "", 配置文件路径) <> "" Then
             提示文本框.Text = Split(读INI("系统配置", "锁屏设置", "", 配置文件路径), "|")(0)
             密码文本框.Text = 解密(Split(读INI("系统配置", "锁屏设置", "", 配置文件路径), "|")(1), 888)
             图片路径文本框.Text = Split(读INI("系统配置", "锁屏设置", "", 配置文件路径), "|")(2)
@@ -145,6 +145,7 @@ Public Class 锁屏设置窗口
         If 保存标签是否绘制 Then
             mySolidBrush2 = New SolidBrush(Color.FromArgb(64, 128, 128, 128))
             MybGrephics.FillRectangle(mySolidBrush2, 0, 0, 54, 16)
+            mySolidBrush2.Dispose()
         End If
     End Sub
 End Class
