@@ -127,11 +127,11 @@ Public Class 定时任务窗口
                 If MsgBox(" 你确定要删除此项目吗？", MsgBoxStyle.DefaultButton2 + MsgBoxStyle.YesNo + MsgBoxStyle.Question, "友情提示") = MsgBoxResult.Yes Then
                     Dim coll As New SortedList()
                     For i As Integer = 0 To 任务表格框.SelectedItems.Count - 1
-                        coll.Add(任务表格框.SelectedItems(i).Text, 任务表格框.SelectedItems(i))
+                        coll.Add(任务表格框.SelectedItems(i).Index, 任务表格框.SelectedItems(i))
                     Next
 
-                    For i As Integer = 0 To coll.Count - 1
-                        定时列表框.Items.Remove(定时列表框.SelectedItem)
+                    For i As Integer = coll.Count - 1 To 0 Step -1
+                        定时列表框.Items.RemoveAt(CInt(coll.GetKey(i)))
                         任务表格框.Items.Remove(DirectCast(coll.GetByIndex(i), ListViewItem))
                     Next
                     Dim sr As String
@@ -192,7 +192,9 @@ Public Class 定时任务窗口
     ''' skip the same blank lines.
     ''' </summary>
     Private Sub 任务表格框_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 任务表格框.SelectedIndexChanged
-        定时列表框.SelectedIndex = 任务表格框.FocusedItem.Index
+        If 任务表格框.FocusedItem IsNot Nothing Then
+            定时列表框.SelectedIndex = 任务表格框.FocusedItem.Index
+        End If
     End Sub
 
     Private Sub 清空任务按钮_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 清空任务按钮.Click
