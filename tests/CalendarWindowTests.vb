@@ -297,7 +297,7 @@ Public Class CalendarWindowTests
         Assert.Equal({"----------所属节气信息----------", "节气名称：立春", "月建名称：建寅", "节或气   ：节", "交节时间：2024-02-04 16:27:05"}, Split(日文, Environment.NewLine).Take(5))
         Assert.Contains("节气名称：大寒", 日文)
         Assert.Contains("节气名称：雨水", 日文)
-        Dim 镜 As Form = 模态("放大镜窗口", Sub() 调用(日, "标签2_MouseDoubleClick", Nothing, 鼠标(5, 5)))
+        Dim 镜 As Form = 模态("放大镜窗口", Sub() 调用(日, "标签2_MouseDoubleClick", Nothing, 鼠标(5, 5, MouseButtons.Right)))
         关(镜)
         关(日)
         界面(Sub() CType(成员(历, "年历切换按钮"), Button).PerformClick())

@@ -45,7 +45,9 @@ Public Class 日节气信息窗口
     End Sub
 
     Private Sub 标签2_MouseDoubleClick(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles 标签2.MouseDoubleClick
-        If 放大镜窗口.counForm = 0 Then
+        If e.Button = MouseButtons.Left Then
+            If Not String.IsNullOrEmpty(标签2.Text) Then Clipboard.SetText(标签2.Text)
+        ElseIf 放大镜窗口.counForm = 0 Then
             Cursor = Cursors.Default
             Dim PF As 放大镜窗口 = New Clock.放大镜窗口(mConfiguration, Cursor.Position)
             PF.ShowDialog()
