@@ -10,7 +10,9 @@ Public Class 日程备忘提醒窗口
     Private Sub 提醒窗口_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         日程提醒窗口是否打开 = False
         GC.Collect()
+        Dim 背景 As Image = Me.BackgroundImage
         Me.BackgroundImage = Nothing
+        If 背景 IsNot Nothing Then 背景.Dispose()
         Me.Dispose()
 
     End Sub
