@@ -7,7 +7,9 @@ Public Class 年节气信息窗口
     End Sub
 
     Private Sub 标签2_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles 标签2.MouseDoubleClick
-        If Clock.放大镜窗口.counForm = 0 Then
+        If e.Button = MouseButtons.Left Then
+            If Not String.IsNullOrEmpty(标签2.Text) Then Clipboard.SetText(标签2.Text)
+        ElseIf Clock.放大镜窗口.counForm = 0 Then
             Me.Cursor = Cursors.Default
             Dim My_窗口实例 As New Clock.放大镜窗口(mConfiguration, Cursor.Position)
             My_窗口实例.ShowDialog()
