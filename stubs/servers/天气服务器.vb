@@ -1,4 +1,4 @@
-' Stand-in for the weather site www.weather.com.cn that 获取天气信息 (004 ___.6.vb) reads: for any city
+' Stand-in for the weather site www.weather.com.cn that 获取天气信息 (004 主窗口.天气.vb) reads: for any city
 ' code it serves the live page /weather1d/<code>.shtml and the forecast page /weather/<code>.shtml in
 ' the layout that the parser reads, filled from a data file that a test or a try writes. Listens on
 ' 127.0.0.1 only; point field 6 of 天气地址信息 at http://127.0.0.1:PORT/weather1d/<code>.shtml.

@@ -1,4 +1,4 @@
-' Stand-in for the Daytime servers (TCP port 13, RFC 867) that 校时窗口 (004 ____.6.vb, DataStandardTime)
+' Stand-in for the Daytime servers (TCP port 13, RFC 867) that 校时窗口 (004 校时窗口.vb, DataStandardTime)
 ' asks for the time: time.nist.gov, time-a/time-b.nist.gov, time-a/time-b.timefreq.bldrdoc.gov.
 ' Listens on 127.0.0.1 only; each connection gets one reply with this machine's current UTC time in
 ' the NIST layout, then is closed:
