@@ -404,7 +404,7 @@ Partial Public Class 主窗口
             'EnumWindows参数：它需要一个地址参数。这不是一个普通地址，而是一个委托类型包含的函数地址，所以必须传递一个委托类型实例参数。 
             Dim callback As EnumThreadWindowsCallback = AddressOf EnumWindowsCallback
             ' 调用API函数，函数将对每个窗口调用回调函数EnumCallback，传递窗口句柄到回调函数中，直到回调函数返回FALSE或者所有窗口都被列举完毕止。 
-            Dim success As Boolean = EnumWindows(callback, DirectCast(IntPtr.Zero, IntPtr))
+            Dim success As Boolean = EnumWindows(callback, IntPtr.Zero)
             If Not success Then
                 Me.ContextMenuStrip = Nothing
                 通知栏提示.ContextMenuStrip = Nothing

@@ -115,7 +115,7 @@ Public Class 定时任务窗口
         End Try
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 添加任务按钮.Click
+    Private Sub 添加任务按钮_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 添加任务按钮.Click
         任务项目设置窗口.ShowDialog()
     End Sub
 

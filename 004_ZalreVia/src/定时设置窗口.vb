@@ -122,7 +122,7 @@ Public Class 定时设置窗口
                 Me.提醒声音框.Enabled = ZFLAG6
         End Select
     End Sub
-    Private Sub Button2_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 图片浏览按钮.Click
+    Private Sub 图片浏览按钮_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 图片浏览按钮.Click
         '设置默认目录
         OpenFileDialog1.InitialDirectory = 程序根目录
         '设置标题

@@ -568,14 +568,14 @@ Partial Public Class 软件设置窗口
     ''' <summary>
     ''' Draws a translucent grey hover highlight while the flag is set.
     ''' </summary>
-    Private Sub Label13_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles 语言标签.Paint
+    Private Sub 语言标签_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles 语言标签.Paint
         Dim g As Graphics = e.Graphics
         If 语言标签是否绘制 = True Then '绘制的时候为整个控件画上一个半透明的灰色背景
             Dim b As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(Color.FromArgb(64, 128, 128, 128))
             g.FillRectangle(b, 0, 0, 54, 16)
         End If
     End Sub
-    Private Sub Label5_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles 锁屏标签.Paint
+    Private Sub 锁屏标签_Paint(sender As Object, e As System.Windows.Forms.PaintEventArgs) Handles 锁屏标签.Paint
         Dim g As Graphics = e.Graphics
         If 锁屏标签是否绘制 = True Then '绘制的时候为整个控件画上一个半透明的灰色背景
             Dim b As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(Color.FromArgb(64, 128, 128, 128))
@@ -608,10 +608,10 @@ Partial Public Class 软件设置窗口
                 语言标签.Refresh()
         End Select
     End Sub
-    Private Sub Label5_Click(sender As Object, e As System.EventArgs) Handles 锁屏标签.Click
+    Private Sub 锁屏标签_Click(sender As Object, e As System.EventArgs) Handles 锁屏标签.Click
         锁屏设置窗口.ShowDialog()
     End Sub
-    Private Sub Label13_Click(sender As Object, e As System.EventArgs) Handles 语言标签.Click
+    Private Sub 语言标签_Click(sender As Object, e As System.EventArgs) Handles 语言标签.Click
         语音报时(语言类型框.SelectedIndex, False, 晨起天亮, 晚上天黑)
         ' Lets pending window messages run while the preview plays.
         Application.DoEvents()
