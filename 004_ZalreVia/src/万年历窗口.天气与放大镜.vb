@@ -110,12 +110,10 @@ Partial Public Class 万年历窗口
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         If 放大镜标签是否绘制 Then
             ' Alpha 32 of 255 gives a faint white highlight over the 30 by 27 icon area.
-            Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
-            g.FillRectangle(mySolidBrush, 0, 0, 30, 27)
-            mySolidBrush.Dispose()
             ' Width and height are reduced by one so the right and bottom edges stay inside the
             ' area drawn.
-            Using borderPen As New Pen(Color.DodgerBlue)
+            Using mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255)), borderPen As New Pen(Color.DodgerBlue)
+                g.FillRectangle(mySolidBrush, 0, 0, 30, 27)
                 e.Graphics.DrawRectangle(borderPen, 0, 0, 放大镜标签.ClientSize.Width - 1, 放大镜标签.ClientSize.Height - 1)
             End Using
         End If

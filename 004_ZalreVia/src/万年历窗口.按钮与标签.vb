@@ -349,10 +349,8 @@ Partial Public Class 万年历窗口
 
             If 今天标签是否绘制 = True Then
                 ' A white fill at alpha 32 plus a blue border marks the hovered label.
-                Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
-                g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                mySolidBrush.Dispose()
-                Using 边框笔 As New Pen(Color.DodgerBlue)
+                Using mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255)), 边框笔 As New Pen(Color.DodgerBlue)
+                    g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
                     e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
                 End Using
             End If
@@ -377,10 +375,8 @@ Partial Public Class 万年历窗口
             g.DrawImage(明天图片, 18, 43, 40, 30)
 
             If 明天标签是否绘制 = True Then
-                Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
-                g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                mySolidBrush.Dispose()
-                Using 边框笔 As New Pen(Color.DodgerBlue)
+                Using mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255)), 边框笔 As New Pen(Color.DodgerBlue)
+                    g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
                     e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
                 End Using
             End If
@@ -405,10 +401,8 @@ Partial Public Class 万年历窗口
             g.DrawImage(后天图片, 18, 43, 40, 30)
 
             If 后天标签是否绘制 = True Then
-                Dim mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255))
-                g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
-                mySolidBrush.Dispose()
-                Using 边框笔 As New Pen(Color.DodgerBlue)
+                Using mySolidBrush As New SolidBrush(Color.FromArgb(32, 255, 255, 255)), 边框笔 As New Pen(Color.DodgerBlue)
+                    g.FillRectangle(mySolidBrush, 0, 0, 74, 77)
                     e.Graphics.DrawRectangle(边框笔, e.ClipRectangle.X, e.ClipRectangle.Y, e.ClipRectangle.Width - 1, e.ClipRectangle.Height - 1)
                 End Using
             End If

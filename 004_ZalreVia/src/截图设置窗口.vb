@@ -36,9 +36,9 @@ Partial Public Class 截图设置窗口
             任务项目设置窗口.任务框.SelectedIndex = 0
         End If
         GC.Collect()
-        Dim 旧背景图片 As Image = Me.BackgroundImage
+        Dim 背景 As Image = Me.BackgroundImage
         Me.BackgroundImage = Nothing
-        If 旧背景图片 IsNot Nothing Then 旧背景图片.Dispose()
+        If 背景 IsNot Nothing Then 背景.Dispose()
         Dispose()
         下划线字体.Dispose()
         常规字体.Dispose()

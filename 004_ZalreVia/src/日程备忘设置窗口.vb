@@ -3,9 +3,9 @@ Imports System.IO
 Public Class 日程备忘设置窗口
     Private Sub 日程备忘设置窗口_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         GC.Collect()
-        Dim bg As Image = Me.BackgroundImage
+        Dim 背景 As Image = Me.BackgroundImage
         Me.BackgroundImage = Nothing
-        If bg IsNot Nothing Then bg.Dispose()
+        If 背景 IsNot Nothing Then 背景.Dispose()
         Me.Dispose()
     End Sub
 
