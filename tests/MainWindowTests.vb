@@ -208,6 +208,14 @@ Public Class MainWindowTests
         Dim 提示 As Form = 夹.等窗体("MessageBoxForm")
         夹.在界面(Sub() 提示.Close())
         Assert.Equal("\界面\32位Png格式\水晶球_蓝.png", 读("图片路径"))
+        ' 配置里有坏值：提示出来，不默默跳过其后的设置。
+        Dim 标志 As String = 读("标志参数")
+        写("标志参数", "abc")
+        窗口.BeginInvoke(New Action(Sub() 窗口.加载软件设置()))
+        提示 = 夹.等窗体("MessageBoxForm")
+        夹.在界面(Sub() 提示.Close())
+        写("标志参数", 标志)
+        夹.在界面(Sub() 窗口.加载软件设置())
         夹.在界面(Sub()
                       Using 图 As New Bitmap(200, 200), g As Graphics = Graphics.FromImage(图) : 窗口.绘制石英钟(g, False) : End Using
                   End Sub)

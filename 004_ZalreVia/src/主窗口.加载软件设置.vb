@@ -12,8 +12,8 @@ Partial Public Class 主窗口
 
     ''' <summary>
     ''' Reads every clock setting from the INI file in a fixed order. Paths are appended straight to
-    ''' the startup folder, so stored paths must begin with a separator. Any exception jumps to the
-    ''' empty Catch, and no later setting is applied.
+    ''' the startup folder, so stored paths must begin with a separator. Any exception is shown in a
+    ''' message box, and no later setting is applied.
     ''' </summary>
     Public Sub 加载软件设置()
         Try
@@ -288,6 +288,7 @@ Partial Public Class 主窗口
 
             显示方式 = 读INI("系统配置", "时钟显示方式", "", 配置文件路径)
         Catch ex As Exception
+            MsgBox("加载软件设置失败：" & ex.Message, MsgBoxStyle.Critical, "友情提示")
         End Try
     End Sub
 
