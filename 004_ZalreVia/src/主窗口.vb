@@ -342,7 +342,7 @@ Partial Public Class 主窗口
             Dim Cur方法32 As IntPtr = Cur方法22.GetHicon
             左右移动cur = New Windows.Forms.Cursor(Cur方法32)
         Catch ex As Exception
-
+            MsgBox("加载主窗口失败：" & ex.Message, MsgBoxStyle.Critical, "友情提示")
         End Try
     End Sub
 
