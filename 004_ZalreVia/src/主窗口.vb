@@ -434,6 +434,8 @@ Partial Public Class 主窗口
     Private Sub 主窗口_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         UnRegisterHotKey(Handle.ToInt32, 0)
         UnRegisterHotKey(Handle.ToInt32, 1)
+        ' The font collection reads the digital font from this memory for as long as it is used.
+        System.Runtime.InteropServices.Marshal.FreeCoTaskMem(fontptr)
         通知栏提示.Dispose()
         Dispose()
     End Sub

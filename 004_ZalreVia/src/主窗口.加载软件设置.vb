@@ -265,7 +265,6 @@ Partial Public Class 主窗口
             System.Runtime.InteropServices.Marshal.Copy(fontbytes, 0, fontptr, fontbytes.Length)
             Static 私有字体集合 As New PrivateFontCollection
             私有字体集合.AddMemoryFont(fontptr, fontbytes.Length)
-            System.Runtime.InteropServices.Marshal.FreeCoTaskMem(fontptr)
             FFS = 私有字体集合.Families
             FName = FFS(0).Name
             模式2液晶字体 = New Font(FFS(0), 16 * 缩放比例, FontStyle.Regular)
