@@ -159,7 +159,7 @@ Public Class Flash窗口
         透明下拉框.Text = 读INI("系统配置", "透明度", "", 配置文件路径)
         ' Only the presence of the "动画时钟" value decides the check mark. Its stored path is not
         ' compared.
-        Dim rk As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        Dim rk As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", False)
         Dim Startupname As Object
         Startupname = rk.GetValue("动画时钟")
         If IsNothing(Startupname) Then

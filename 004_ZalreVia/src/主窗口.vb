@@ -278,7 +278,7 @@ Partial Public Class 主窗口
             OldLocation = Location
 
             '读取注册表,判断开机自启动是否手动设置过
-            Dim regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+            Dim regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", False)
             Dim value = regKey.GetValue("京鼎石英钟")
             If IsNothing(value) Then
                 开机自启动.Image = Nothing
