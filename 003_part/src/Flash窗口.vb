@@ -18,9 +18,9 @@ Public Class Flash窗口
                 ' still reach the MouseDown drag code.
                 MyBase.WndProc(m)
                 Dim pos As Point
-                ' LParam packs screen coordinates, with X in the low word and Y in the high word.
-                ' They are converted to client coordinates before the edge tests.
-                pos = New Point(m.LParam.ToInt32 And &HFFFF, m.LParam.ToInt32 >> 16 And &HFFFF)
+                ' LParam packs screen coordinates as signed words, with X in the low word and Y in
+                ' the high word. They are converted to client coordinates before the edge tests.
+                pos = New Point(m.LParam.ToInt32)
                 pos = PointToClient(pos)
                 If pos.X <= 5 Then
                     If pos.Y <= 5 Then
