@@ -168,9 +168,9 @@ Partial Public Class 软件设置窗口
         OpenFileDialog1.Title = "请选择背景图片"
         OpenFileDialog1.Filter = "图片文件(*.bmp;*.jpg; *.jpeg;*.png)|*.bmp;*.jpg; *.jpeg;*.png"
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            写INI("系统配置", "窗口背景图片", OpenFileDialog1.FileName, 配置文件路径)
             Dim buf As Byte() = System.IO.File.ReadAllBytes(OpenFileDialog1.FileName)
             Dim bm As System.Drawing.Bitmap = New System.Drawing.Bitmap(New System.IO.MemoryStream(buf))
+            写INI("系统配置", "窗口背景图片", OpenFileDialog1.FileName, 配置文件路径)
             Me.BackgroundImage = bm
             窗口文字颜色 = 颜色值转颜色(读INI("系统配置", "窗口文字颜色", "", 配置文件路径))
             反弹.ForeColor = 窗口文字颜色
