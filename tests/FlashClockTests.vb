@@ -109,6 +109,12 @@ Public Class FlashClockTests
         窗口 = 重新打开()
         Assert.Equal(New Size(300, 150), 窗口.Size)
         Assert.Equal(New Point(140, 110), 窗口.Location)
+        ' A saved size that is not a number is reported at the next load.
+        写INI("系统配置", "窗口大小", "abc|150|", 配置文件路径)
+        Dim 提示 As String = Nothing
+        应答消息框(Sub(文字) 提示 = 文字)
+        重新打开()
+        Assert.StartsWith("加载动画设置失败：", 提示)
     End Sub
 
     <Fact>
@@ -306,17 +312,22 @@ Public Class FlashClockTests
     End Sub
 
     ''' <summary>The main program is looked for in the folder above (here tests\); a small tool stands in for it.</summary>
-    <Fact>
-    Public Sub 显示石英钟启动上一级文件夹的主程序并关闭_缺少时提示()
-        Dim 窗口 = 打开()
-        Dim 提示 As String = Nothing
+    ''' <summary>Starts a timer that closes the next message box and hands its text to 收到.</summary>
+    Private Shared Sub 应答消息框(ByVal 收到 As Action(Of String))
         Dim 应答 As New Timer With {.Interval = 200}
         AddHandler 应答.Tick, Sub()
                                 Dim 对话框 = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal)
                                 If 对话框 Is Nothing Then Exit Sub
-                                应答.Stop() : 提示 = 对话框.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(对话框) : 对话框.Close()
+                                应答.Stop() : 收到(对话框.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(对话框)) : 对话框.Close()
                             End Sub
         应答.Start()
+    End Sub
+
+    <Fact>
+    Public Sub 显示石英钟启动上一级文件夹的主程序并关闭_缺少时提示()
+        Dim 窗口 = 打开()
+        Dim 提示 As String = Nothing
+        应答消息框(Sub(文字) 提示 = 文字)
         窗口.显示石英钟.PerformClick()
         Assert.Equal("缺少石英钟程序文件！", 提示)
         Assert.True(窗口.Visible)

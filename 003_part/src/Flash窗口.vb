@@ -210,8 +210,8 @@ Public Class Flash窗口
     End Sub
 
     ''' <summary>
-    ''' Settings are applied in order: movie, size, then colours. Any exception is swallowed, so a
-    ''' failure leaves the later steps unapplied.
+    ''' Settings are applied in order: movie, size, then colours. Any exception is shown in a message
+    ''' box, and the later steps stay unapplied.
     ''' </summary>
     Public Sub 动画窗口加载设置()
         Try
@@ -228,7 +228,7 @@ Public Class Flash窗口
             动画框.BackgroundColor = Split(动画颜色, "|")(0)
             Me.BackColor = 程序辅助类.颜色值转颜色(Split(动画颜色, "|")(1))
         Catch ex As Exception
-
+            MsgBox("加载动画设置失败：" & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     ''' <summary>
