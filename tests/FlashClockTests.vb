@@ -311,7 +311,6 @@ Public Class FlashClockTests
         Assert.True(收起)
     End Sub
 
-    ''' <summary>The main program is looked for in the folder above (here tests\); a small tool stands in for it.</summary>
     ''' <summary>Starts a timer that closes the next message box and hands its text to 收到.</summary>
     Private Shared Sub 应答消息框(ByVal 收到 As Action(Of String))
         Dim 应答 As New Timer With {.Interval = 200}
@@ -323,6 +322,7 @@ Public Class FlashClockTests
         应答.Start()
     End Sub
 
+    ''' <summary>The main program is looked for in the folder above (here tests\); a small tool stands in for it.</summary>
     <Fact>
     Public Sub 显示石英钟启动上一级文件夹的主程序并关闭_缺少时提示()
         Dim 窗口 = 打开()
